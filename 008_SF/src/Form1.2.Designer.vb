@@ -1,0 +1,63 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CheckBox_BMP使用 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_bitmap7 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_bitmap6 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_bitmap5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_bitmap4 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_bitmap3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_bitmap2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_bitmap1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button_書換 As System.Windows.Forms.Button
+    Friend WithEvents Button_クリア7 As System.Windows.Forms.Button
+    Friend WithEvents Button_クリア3 As System.Windows.Forms.Button
+    Friend WithEvents Button_クリア5 As System.Windows.Forms.Button
+    Friend WithEvents Button_クリア1 As System.Windows.Forms.Button
+    Friend WithEvents Button_クリア6 As System.Windows.Forms.Button
+    Friend WithEvents Button_クリア2 As System.Windows.Forms.Button
+    Friend WithEvents Button_クリア4 As System.Windows.Forms.Button
+    Friend WithEvents Label_SRAMTOTAL As System.Windows.Forms.Label
+    Friend WithEvents Label_ROMTOTAL As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label_SRAMSIZE7 As System.Windows.Forms.Label
+    Friend WithEvents Label_ROMSIZE7 As System.Windows.Forms.Label
+    Friend WithEvents Label_SRAMSIZE6 As System.Windows.Forms.Label
+    Friend WithEvents Label_ROMSIZE6 As System.Windows.Forms.Label
+    Friend WithEvents Label_SRAMSIZE5 As System.Windows.Forms.Label
+    Friend WithEvents Label_ROMSIZE5 As System.Windows.Forms.Label
+    Friend WithEvents Label_SRAMSIZE4 As System.Windows.Forms.Label
+    Friend WithEvents Label_ROMSIZE4 As System.Windows.Forms.Label
+    Friend WithEvents Label_SRAMSIZE3 As System.Windows.Forms.Label
+    Friend WithEvents Label_ROMSIZE3 As System.Windows.Forms.Label
+    Friend WithEvents Label_SRAMSIZE2 As System.Windows.Forms.Label
+    Friend WithEvents Label_ROMSIZE2 As System.Windows.Forms.Label
+    Friend WithEvents Label_SRAMSIZE1 As System.Windows.Forms.Label
+    Friend WithEvents Label_ROMSIZE1 As System.Windows.Forms.Label
+    Friend WithEvents Label_SRAMSIZE0 As System.Windows.Forms.Label
+    Friend WithEvents Label_ROMSIZE0 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label_MODE7 As System.Windows.Forms.Label
+    Friend WithEvents Label_MODE6 As System.Windows.Forms.Label
+    Friend WithEvents Label_MODE5 As System.Windows.Forms.Label
+    Friend WithEvents Label_MODE4 As System.Windows.Forms.Label
+    Friend WithEvents Label_MODE3 As System.Windows.Forms.Label
+    Friend WithEvents Label_MODE2 As System.Windows.Forms.Label
+    Friend WithEvents Label_MODE1 As System.Windows.Forms.Label
+    Friend WithEvents Label_MODE0 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label_TITLE7 As System.Windows.Forms.Label
+    Friend WithEvents Label_TITLE6 As System.Windows.Forms.Label
+    Friend WithEvents Label_TITLE5 As System.Windows.Forms.Label
+    Friend WithEvents Label_TITLE4 As System.Windows.Forms.Label
+    Friend WithEvents Label_TITLE3 As System.Windows.Forms.Label
+    Friend WithEvents Label_TITLE2 As System.Windows.Forms.Label
+    Friend WithEvents Label_TITLE1 As System.Windows.Forms.Label
+    Friend WithEvents Label_TITLE0 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+
+End Class
