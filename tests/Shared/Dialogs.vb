@@ -1,0 +1,42 @@
+Imports System.Reflection
+
+''' <summary>
+''' Answers the modal dialogs (MsgBox, MessageBox, InputBox) that the code under test shows, from
+''' the form's own message loop, and keeps their texts.
+''' </summary>
+Public Class Dialogs
+    Implements IDisposable
+
+    Public ReadOnly Texts As New List(Of String)
+    ''' <summary>The answers given in turn: a DialogResult, or the text typed into an InputBox.</summary>
+    Public ReadOnly Answers As New Queue(Of Object)
+    Private WithEvents Timer1 As New Timer With {.Interval = 30, .Enabled = True}
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If Not f.Modal Then Continue For
+            Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Texts.Add(If(text IsNot Nothing, CStr(text.GetValue(f)), f.Text))
+            Dim answer As Object = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            If TypeOf answer Is String Then
+                Dim box = Controls(f).OfType(Of TextBox).First()
+                box.Text = CStr(answer)
+                answer = DialogResult.OK
+            End If
+            f.DialogResult = CType(answer, DialogResult)
+        Next
+    End Sub
+
+    Public Shared Function Controls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controls(x)))
+    End Function
+
+    ''' <summary>The control of that name, wherever it stands on the form.</summary>
+    Public Shared Function Find(Of T As Control)(form As Control, name As String) As T
+        Return Controls(form).OfType(Of T).First(Function(x) x.Name = name)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Timer1.Dispose()
+    End Sub
+End Class
