@@ -40,3 +40,12 @@ Public Class Dialogs
         Timer1.Dispose()
     End Sub
 End Class
+
+Public Module Program
+    ''' <summary>Gives the program's My.Application the command line that the test host can't.</summary>
+    Public Sub SetCommandLine(form As Type, ParamArray args() As String)
+        Dim project = form.Assembly.GetTypes().First(Function(t) t.FullName.EndsWith(".My.MyProject"))
+        Dim app = project.GetProperty("Application", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+        app.GetType().GetProperty("InternalCommandLine", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(app, New ObjectModel.ReadOnlyCollection(Of String)(args))
+    End Sub
+End Module
