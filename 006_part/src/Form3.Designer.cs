@@ -1442,7 +1442,7 @@ namespace ＮＳＦ曲番変更とプレイ時間設定
 					HENSU2BYTE = hensu2;
 					HENSU3BYTE = hensu3;
 					for (j = 0; j <= hensu2int - 1; j++) {
-						ListView1.Items[j].SubItems[1].Text = Conversions.ToString(HENSU1BYTE[j]);
+						ListView1.Items[j].SubItems[1].Text = Conversions.ToString(HENSU1BYTE[j] + 1);
 						hensu1int = 0;
 						hensu1int = (HENSU2BYTE[j] * 256) + HENSU3BYTE[j];
 						ListView1.Items[j].SubItems[2].Text = Conversions.ToString((hensu1int / 60)) + ":" + Conversions.ToString((hensu1int % 60));
