@@ -3,7 +3,11 @@ Imports System.IO
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class Form1Tests
-    Private ReadOnly ini As String = Path.Combine(Application.StartupPath, "ゲーム・エミュレータ設定.ini")
+    Private ReadOnly ini As String = Path.Combine(Path.GetDirectoryName(GetType(a.Form1).Assembly.Location), "ゲーム・エミュレータ設定.ini")
+
+    Public Sub New()
+        SetCommandLine(GetType(a.Form1))
+    End Sub
 
     Private Function Boxes(form As Form) As TextBox()
         Return Dialogs.Controls(form).OfType(Of TextBox).ToArray()
@@ -25,7 +29,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub SavingWritesEveryRowAndBlanksAMissingFile()
         File.Delete(ini)
-        Dim exe = Path.Combine(Path.GetTempPath(), "エミュ.exe")
+        Dim exe = Path.Combine(Application.StartupPath, "エミュ.exe")
         File.WriteAllText(exe, "")
         Using form As New a.Form1, dialogs As New Dialogs
             form.Show()

@@ -5,6 +5,7 @@ using System.Configuration;
 using System.IO;
 using System.Linq;
 using System.Reflection;
+using System.Runtime.InteropServices;
 using System.Text;
 using System.Windows.Forms;
 using Xunit;
@@ -59,8 +60,14 @@ public class FormTests
 
 	static object Settings => typeof(Form3).Assembly.GetType("ＮＳＦ曲番変更とプレイ時間設定.My.MySettings").GetProperty("Default").GetValue(null);
 
+	[DllImport("__Internal")]
+	static extern int mono_runtime_set_main_args(int argc, string[] argv);
+
+	/// <summary>Starts the form with the program's command line: its exe, then the arguments.</summary>
 	static Form3 Start(params string[] args)
 	{
+		var argv = new[] { typeof(Form3).Assembly.Location }.Concat(args).ToArray();
+		mono_runtime_set_main_args(argv.Length, argv);
 		var project = typeof(Form3).Assembly.GetType("ＮＳＦ曲番変更とプレイ時間設定.My.MyProject");
 		var app = project.GetField("Application").GetValue(null);
 		app.GetType().GetProperty("InternalCommandLine", BindingFlags.Instance | BindingFlags.NonPublic).SetValue(app, new ReadOnlyCollection<string>(args));

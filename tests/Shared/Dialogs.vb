@@ -42,8 +42,18 @@ Public Class Dialogs
 End Class
 
 Public Module Program
-    ''' <summary>Gives the program's My.Application the command line that the test host can't.</summary>
+    <Runtime.InteropServices.DllImport("__Internal")>
+    Private Function mono_runtime_set_main_args(argc As Integer, argv() As String) As Integer
+    End Function
+
+    ''' <summary>
+    ''' Gives the process the command line that the program is started with: its exe (so that
+    ''' Application.StartupPath is the test's folder), then the arguments (Command(),
+    ''' My.Application.CommandLineArgs).
+    ''' </summary>
     Public Sub SetCommandLine(form As Type, ParamArray args() As String)
+        Dim argv = {form.Assembly.Location}.Concat(args).ToArray()
+        mono_runtime_set_main_args(argv.Length, argv)
         Dim project = form.Assembly.GetTypes().First(Function(t) t.FullName.EndsWith(".My.MyProject"))
         Dim app = project.GetProperty("Application", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
         app.GetType().GetProperty("InternalCommandLine", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(app, New ObjectModel.ReadOnlyCollection(Of String)(args))
