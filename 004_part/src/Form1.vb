@@ -384,6 +384,7 @@ Public Class Form1
             End If
         Next
 
+        Process1.StartInfo.UserName = ""
         Process1.StartInfo.Arguments = "/e,""" & s & """"
         Process1.StartInfo.FileName = "Explorer.exe"
         Process1.Start()
@@ -759,9 +760,9 @@ Public Class Form1
         ' stays empty and the existence check below stops the launch.
         For Each listViewItem2 In ListView1.SelectedItems
             If NESと同じフォルダーに書く.Checked Then
-                対象ファイル名 = Trim(listViewItem2.SubItems(1).Text) + "\" + Trim(listViewItem2.SubItems(2).Text) + ".FDS"
+                対象ファイル名 = Trim(listViewItem2.SubItems(1).Text) + "\" + Trim(listViewItem2.SubItems(2).Text) + ".fds"
             Else
-                対象ファイル名 = 出力フォルダー名.Text + "\" + Trim(listViewItem2.SubItems(2).Text) + ".FDS"
+                対象ファイル名 = 出力フォルダー名.Text + "\" + Trim(listViewItem2.SubItems(2).Text) + ".fds"
             End If
         Next
 
@@ -776,7 +777,7 @@ Public Class Form1
         If a <> 0 Then
             プロセス実行中チェック(Trim(エミュレータ名入力.Text))
         End If
-        System.Diagnostics.Process.Start("""" & Trim(エミュレータ名入力.Text) & """", """" & 対象ファイル名 & """")
+        System.Diagnostics.Process.Start(Trim(エミュレータ名入力.Text), """" & 対象ファイル名 & """")
 
     End Sub
     Private Sub プロセス実行中チェック(ByVal フルファイル名 As String)

@@ -36,6 +36,16 @@ Public Class Dialogs
         Return Controls(form).OfType(Of T).First(Function(x) x.Name = name)
     End Function
 
+    ''' <summary>A form's member (a menu item, a handler's field…) by name.</summary>
+    Public Shared Function Member(Of T)(form As Object, name As String) As T
+        Return CType(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(form), T)
+    End Function
+
+    ''' <summary>Calls a form's own event handler, as its control would.</summary>
+    Public Shared Sub Raise(form As Object, handler As String, ParamArray args() As Object)
+        form.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(form, args)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Timer1.Dispose()
     End Sub
