@@ -6,7 +6,9 @@ Public Class メイン
     Private tooltip_Y As Integer
 
     Private Sub メイン_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The last library is saved first, then history and favourites are written.
+        ' Closing before any library is chosen (none registered yet) has nothing to save. Otherwise
+        ' the last library is saved first, then history and favourites are written.
+        If 現在のライブラリ名 = "" Then Exit Sub
         PutIni("お気に入り実行", "最後のライブラリ名", 現在のライブラリ名, iniファイル名)
 
         履歴表示書込処理()
@@ -226,7 +228,6 @@ Public Class メイン
                 更新日時 = Format$(Now, "yyyy/MM/dd HH:mm:ss")
                 ライブラリ名 = 現在のライブラリ名
                 ファイル名 = .SubItems(1).Text
-                ファイル名s = .SubItems(2).Text
                 タイトル名 = .SubItems(3).Text
 
                 Dim i As Integer
@@ -250,6 +251,8 @@ Public Class メイン
 
                 Next i
                 i = 履歴表示レコード数
+                ' A full history (200 entries) gives its last entry to the newest launch.
+                If i = 200 Then i = 199 : 履歴表示レコード数 = 199
                 履歴表示書込日時(i) = 更新日時
                 履歴表示ライブラリ名(i) = ライブラリ名
                 履歴表示ファイル名(i) = ファイル名
@@ -291,8 +294,8 @@ Public Class メイン
                         実行ファイル名 = 関連付けファイル名取得(ファイル名)
                     End If
 
-                    ' When an association exists, the name is cleared, so the file is opened below
-                    ' through the shell rather than by path.
+                    ' When an association exists, the name is cleared, so the file goes below to the
+                    ' program associated with its type.
                     If 実行ファイル名 <> "" Then
                         実行ファイル名 = ""
                         Exit For
@@ -320,9 +323,10 @@ Public Class メイン
                 End If
             End If
         Next
+        If 実行ファイル名 = "" Then 実行ファイル名 = 関連付けファイル名取得(ファイル名)
         If 実行ファイル名 <> "" Then
-            ' Both paths are quoted so that spaces in them survive as single arguments.
-            System.Diagnostics.Process.Start("""" & 実行ファイル名 & """", """" & Trim(ファイル名) & """")
+            ' The file is quoted so that spaces in it survive as one argument.
+            System.Diagnostics.Process.Start(実行ファイル名, """" & Trim(ファイル名) & """")
         Else
             System.Diagnostics.Process.Start("""" & ファイル名 & """")
         End If
@@ -396,8 +400,12 @@ Public Class メイン
 
     End Sub
 
-    Private Sub ListView1_DragEnter(sender As Object, _
-                                     e As System.Windows.Forms.DragEventArgs) Handles ListView1.DragEnter
+    Private Sub ListView1_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles ListView1.DragEnter
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.Copy
+    End Sub
+
+    Private Sub ListView1_DragDrop(sender As Object, _
+                                     e As System.Windows.Forms.DragEventArgs) Handles ListView1.DragDrop
         Dim 新項目 As String
         Dim iTmp As Integer
         Dim dLen As Long
