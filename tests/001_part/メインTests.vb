@@ -190,7 +190,7 @@ Public Class メインTests
         End Using
         Dim link = File.ReadAllBytes(Path.Combine(desktop, "お気に入り実行.lnk"))
         Assert.Equal(&H4C, link(0))
-        Assert.Contains(exeDir & "\お気に入り実行.exe", Encoding.Unicode.GetString(link))
+        Assert.Contains(BitConverter.ToString(Encoding.Unicode.GetBytes(exeDir & "\お気に入り実行.exe")), BitConverter.ToString(link))
     End Sub
 
     <Fact>
