@@ -646,8 +646,8 @@ Partial Public Class メインメニュー
             fullpath = 関連付けファイル名取得(ファイル名)
           End If
 
-          ' An association was found, so fullpath is cleared on purpose. The Process.Start below
-          ' then opens the file itself and lets the shell pick the program.
+          ' An association was found, so fullpath is cleared on purpose. Below, the file then goes
+          ' to the program associated with its type.
           If (fullpath <> "") Then
             fullpath = ""
             Exit For
@@ -678,9 +678,10 @@ Partial Public Class メインメニュー
     Next r
 
     ' fullpath is also empty when no registered extension matched, so unregistered extensions fall
-    ' back to the shell association. The launcher path is quoted so that spaces in it survive.
+    ' back to the association too.
+    If fullpath = "" Then fullpath = 関連付けファイル名取得(ファイル名)
     If fullpath <> "" Then
-      System.Diagnostics.Process.Start(CStr("""" & fullpath & """"), Trim(ファイル名))
+      System.Diagnostics.Process.Start(fullpath, Trim(ファイル名))
     Else
       System.Diagnostics.Process.Start(CStr("""" & (ファイル名) & """"))
     End If

@@ -5,7 +5,7 @@ Partial Public Class メインメニュー
 
     Dim cmds As String
 
-    Private Sub メインメニュー_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub メインメニュー_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim bufversion(1024) As Byte
         Dim ansi As String
         Dim i, j As Integer
@@ -590,12 +590,14 @@ Partial Public Class メインメニュー
         現在のライブラリ名 = ret
 
 
-        If System.IO.File.Exists(実行フォルダ名データ & "\ライブラリ管理_" & selname & ".txt") = True Then
+        ' Each list of the library, ライブラリ管理_<library>_<用途名>.txt, moves to the new name.
+        For Each リスト In System.IO.Directory.GetFiles(実行フォルダ名データ, "ライブラリ管理_" & selname & "_*.txt")
+            Dim 新リスト As String = 実行フォルダ名データ & "\ライブラリ管理_" & ret & Mid(System.IO.Path.GetFileName(リスト), Len("ライブラリ管理_" & selname) + 1)
             ' File.Move throws if the target exists, so any file already under the new name is
             ' deleted first.
-            System.IO.File.Delete(実行フォルダ名データ & "\ライブラリ管理_" & ret & ".txt")
-            System.IO.File.Move(実行フォルダ名データ & "\ライブラリ管理_" & selname & ".txt", 実行フォルダ名データ & "\ライブラリ管理_" & ret & ".txt")
-        End If
+            System.IO.File.Delete(新リスト)
+            System.IO.File.Move(リスト, 新リスト)
+        Next
 
         If System.IO.File.Exists(実行フォルダ名データ & "\ライブラリ管理_お気に入り_" & selname & ".txt") = True Then
             System.IO.File.Delete(実行フォルダ名データ & "\ライブラリ管理_お気に入り_" & ret & ".txt")
@@ -673,12 +675,11 @@ Partial Public Class メインメニュー
             お気に入り表示_FRM.Close()
         End If
 
-        scs = 実行フォルダ名データ & "\ライブラリー管理_" & res & ".txt"
-        If System.IO.File.Exists(scs) = True Then
+        For Each scs In System.IO.Directory.GetFiles(実行フォルダ名データ, "ライブラリ管理_" & res & "_*.txt")
             DeleteFile(scs, 1)
-        End If
+        Next
 
-        scs = 実行フォルダ名データ & "\ライブラリー管理_お気に入り_" & res & ".txt"
+        scs = 実行フォルダ名データ & "\ライブラリ管理_お気に入り_" & res & ".txt"
         If System.IO.File.Exists(scs) = True Then
             DeleteFile(scs, 1)
         End If

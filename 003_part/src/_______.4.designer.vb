@@ -1,6 +1,26 @@
 Partial Class メインメニュー
     Inherits System.Windows.Forms.Form
 
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
     Friend WithEvents ライブラリ名登録ボタン As System.Windows.Forms.Button
     Friend WithEvents 拡張子名登録ボタン As System.Windows.Forms.Button
     Friend WithEvents ListView1 As System.Windows.Forms.ListView

@@ -53,7 +53,7 @@ Partial Public Class メインメニュー
     ''' Runs when the main window has closed. The helper windows are closed first, and then the
     ''' list, extension links, favourites and display option are written to the settings file.
     ''' </summary>
-    Private Sub メインメニュー_FormClosed(ByVal Sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub メインメニュー_FormClosed(ByVal Sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Dim a As Integer
         Dim data As String = ""
         Dim 項目名 As String
