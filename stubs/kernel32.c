@@ -132,3 +132,9 @@ int WritePrivateProfileStringA(char *app_in, char *key_in, char *val_in, char *f
     free(app); free(key); free(val); free(file);
     return ok;
 }
+
+/* GetCurrentProcess: the pseudo handle -1, as on Windows. */
+void *GetCurrentProcess(void)
+{
+    return (void *)-1;
+}

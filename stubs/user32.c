@@ -61,3 +61,17 @@ int SetForegroundWindow(int hwnd)
     XFlush(dpy);
     return 1;
 }
+
+/* ExitWindowsEx: nothing powers off here; the request is recorded in $EXITWINDOWS_LOG (or stderr). */
+#include <stdio.h>
+#include <stdlib.h>
+
+int ExitWindowsEx(int flags, int reason)
+{
+    const char *log = getenv("EXITWINDOWS_LOG");
+    FILE *f = log ? fopen(log, "a") : stderr;
+    if (!f) return 0;
+    fprintf(f, "ExitWindowsEx %d %d\n", flags, reason);
+    if (f != stderr) fclose(f);
+    return 1;
+}

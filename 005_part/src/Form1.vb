@@ -971,10 +971,10 @@ Private Structure TOKEN_PRIVILEGES
                 If NSFと同じフォルダーに書く.Checked = True Then
                     パソファミ起動パラメータ = 入力ＮＳＦファイル名 & "," & Format(起動数, "000")
                 Else
-                    パソファミ起動パラメータ = 入力ＮＳＦファイル名 & "," & Format(起動数, "000") & "," & 作成フォルダー名
+                    パソファミ起動パラメータ = 入力ＮＳＦファイル名 & "," & Format(起動数, "000") & "," & 作成フォルダー名 & "\" ' \\ before the closing quote is one \
                 End If
 
-                プロセス名 = Process.Start("""" & パソファミフルファイル名 & """", """" & パソファミ起動パラメータ & """")
+                プロセス名 = Process.Start(パソファミフルファイル名, """" & パソファミ起動パラメータ & """")
                 プロセス名.PriorityClass = System.Diagnostics.ProcessPriorityClass.Normal
 
                 曲毎開始時刻 = DateTime.Now
@@ -1174,10 +1174,10 @@ Private Structure TOKEN_PRIVILEGES
         If NSFと同じフォルダーに書く.Checked = True Then
             パソファミ起動パラメータ = 入力ＮＳＦファイル名 & "," & Format(起動数, "000")
         Else
-            パソファミ起動パラメータ = 入力ＮＳＦファイル名 & "," & Format(起動数, "000") & "," & 作成フォルダー名
+            パソファミ起動パラメータ = 入力ＮＳＦファイル名 & "," & Format(起動数, "000") & "," & 作成フォルダー名 & "\" ' \\ before the closing quote is one \
         End If
 
-        プロセス名 = Process.Start("""" & パソファミフルファイル名 & """", """" & パソファミ起動パラメータ & """")
+        プロセス名 = Process.Start(パソファミフルファイル名, """" & パソファミ起動パラメータ & """")
         プロセス名.PriorityClass = System.Diagnostics.ProcessPriorityClass.Normal
 
         曲毎開始時刻 = DateTime.Now
@@ -1302,7 +1302,7 @@ next_step:
             ' conversion.
             Call プロセス実行中チェック(Trim(パソファミフルファイル名))
 
-            System.Diagnostics.Process.Start("""" & パソファミフルファイル名 & """", """" & fname & """")      ' パソファミ起動
+            System.Diagnostics.Process.Start(パソファミフルファイル名, """" & fname & """")      ' パソファミ起動
 
         End If
 
@@ -1328,7 +1328,7 @@ next_step:
         Call プロセス実行中チェック(Trim(パソファミフルファイル名))
 
 
-        System.Diagnostics.Process.Start("""" & パソファミフルファイル名 & """", """" & fname & """")      ' パソファミ起動
+        System.Diagnostics.Process.Start(パソファミフルファイル名, """" & fname & """")      ' パソファミ起動
 
 
     End Sub
@@ -1355,6 +1355,7 @@ next_step:
             Exit Sub
         End If
 
+        Process1.StartInfo.UserName = ""
         Process1.StartInfo.Arguments = "/e,""" & fname & """"
         Process1.StartInfo.FileName = "Explorer.exe"
         Process1.Start()
