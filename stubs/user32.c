@@ -5,7 +5,6 @@
    live window of the display. */
 #include <X11/Xlib.h>
 
-static Display *dpy;
 static int failed;
 
 static int on_error(Display *d, XErrorEvent *e)
@@ -15,37 +14,61 @@ static int on_error(Display *d, XErrorEvent *e)
     return 0;
 }
 
-static Display *display(void)
+/* Each call has a connection of its own, and its own error handler only for that time, so that
+   Mono's X11 driver keeps its display and its handler to itself. */
+static Display *open_display(XErrorHandler *previous)
 {
-    if (!dpy && (dpy = XOpenDisplay(NULL)) != NULL) XSetErrorHandler(on_error);
-    return dpy;
+    Display *d = XOpenDisplay(NULL);
+    if (d) *previous = XSetErrorHandler(on_error);
+    failed = 0;
+    return d;
+}
+
+static void close_display(Display *d, XErrorHandler previous)
+{
+    XSync(d, False);
+    XSetErrorHandler(previous);
+    XCloseDisplay(d);
+}
+
+static int live(Display *d, int hwnd)
+{
+    XWindowAttributes a;
+    int ok = hwnd && XGetWindowAttributes(d, (Window)(unsigned)hwnd, &a);
+    XSync(d, False);
+    return ok && !failed;
 }
 
 int IsWindow(int hwnd)
 {
-    XWindowAttributes a;
-    if (!hwnd || !display()) return 0;
-    failed = 0;
-    int ok = XGetWindowAttributes(dpy, (Window)(unsigned)hwnd, &a);
-    XSync(dpy, False);
-    return ok && !failed;
+    XErrorHandler previous;
+    Display *d = open_display(&previous);
+    if (!d) return 0;
+    int ok = live(d, hwnd);
+    close_display(d, previous);
+    return ok;
 }
 
 int PostMessageA(int hwnd, int msg, int wParam, int lParam)
 {
-    if (!IsWindow(hwnd)) return 0;
-    XEvent ev = { 0 };
-    ev.xclient.type = ClientMessage;
-    ev.xclient.window = (Window)(unsigned)hwnd;
-    ev.xclient.message_type = XInternAtom(dpy, "_SWF_PostMessageAtom", False);
-    ev.xclient.format = 32;
-    ev.xclient.data.l[0] = (unsigned)hwnd;
-    ev.xclient.data.l[1] = msg;
-    ev.xclient.data.l[2] = wParam;
-    ev.xclient.data.l[3] = lParam;
-    XSendEvent(dpy, (Window)(unsigned)hwnd, False, NoEventMask, &ev);
-    XFlush(dpy);
-    return 1;
+    XErrorHandler previous;
+    Display *d = open_display(&previous);
+    if (!d) return 0;
+    int ok = live(d, hwnd);
+    if (ok) {
+        XEvent ev = { 0 };
+        ev.xclient.type = ClientMessage;
+        ev.xclient.window = (Window)(unsigned)hwnd;
+        ev.xclient.message_type = XInternAtom(d, "_SWF_PostMessageAtom", False);
+        ev.xclient.format = 32;
+        ev.xclient.data.l[0] = (unsigned)hwnd;
+        ev.xclient.data.l[1] = msg;
+        ev.xclient.data.l[2] = wParam;
+        ev.xclient.data.l[3] = lParam;
+        XSendEvent(d, (Window)(unsigned)hwnd, False, NoEventMask, &ev);
+    }
+    close_display(d, previous);
+    return ok;
 }
 
 int SendMessageA(int hwnd, int msg, int wParam, int lParam)
@@ -56,10 +79,13 @@ int SendMessageA(int hwnd, int msg, int wParam, int lParam)
 
 int SetForegroundWindow(int hwnd)
 {
-    if (!IsWindow(hwnd)) return 0;
-    XRaiseWindow(dpy, (Window)(unsigned)hwnd);
-    XFlush(dpy);
-    return 1;
+    XErrorHandler previous;
+    Display *d = open_display(&previous);
+    if (!d) return 0;
+    int ok = live(d, hwnd);
+    if (ok) XRaiseWindow(d, (Window)(unsigned)hwnd);
+    close_display(d, previous);
+    return ok;
 }
 
 /* ExitWindowsEx: nothing powers off here; the request is recorded in $EXITWINDOWS_LOG (or stderr). */
