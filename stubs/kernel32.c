@@ -3,10 +3,13 @@
    names, CRLF lines, '\' in paths turned into '/'.
    Mono passes each VB "ByVal String" as an in/out buffer and rebuilds it on return from as many
    UTF-8 bytes as it had characters, so every input string is blanked with ASCII spaces once read. */
+#define _GNU_SOURCE
+#include <dlfcn.h>
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
 #include <strings.h>
+#include <unistd.h>
 
 /* Copies s, then overwrites its first (character count) bytes with spaces. */
 char *take(char *s)
@@ -137,4 +140,28 @@ int WritePrivateProfileStringA(char *app_in, char *key_in, char *val_in, char *f
 void *GetCurrentProcess(void)
 {
     return (void *)-1;
+}
+
+/* LoadLibraryW / FreeLibrary, for the programs that check an archive DLL's presence: the answer is
+   whether its stand-in stands beside this library. */
+int LoadLibraryW(const unsigned short *name)
+{
+    static const char *map[][2] = { { "unzip32.dll", "libunarc32.so" }, { "unlha32.dll", "libunarc32.so" },
+                                    { "lmzip64.dll", "libunarc64.so" }, { "lmlha64.dll", "libunarc64.so" } };
+    char dll[64] = "", path[4096];
+    Dl_info info;
+    for (int i = 0; name && name[i] && i < 63; i++) dll[i] = name[i] >= 'A' && name[i] <= 'Z' ? name[i] + 32 : (char)name[i];
+    if (!dladdr((void *)LoadLibraryW, &info)) return 0;
+    for (size_t i = 0; i < sizeof map / sizeof *map; i++) {
+        if (strcmp(dll, map[i][0])) continue;
+        snprintf(path, sizeof path, "%s", info.dli_fname);
+        strcpy(strrchr(path, '/') ? strrchr(path, '/') + 1 : path, map[i][1]);
+        return access(path, R_OK) == 0;
+    }
+    return 0;
+}
+
+int FreeLibrary(int module)
+{
+    return module != 0;
 }

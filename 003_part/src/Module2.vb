@@ -212,8 +212,9 @@ Module Module2
                             Dim lCrc As Integer
                             Dim i As Integer
                             lCrc = ＣＲＣ取得(files(0))
-                            For i = 0 To NES_CRC_TBLX.nes_crc_tbl.Length - 1
-                                If lCrc = NES_CRC_TBLX.nes_crc_tbl(i) Then
+                            ' The table holds 4-byte big-endian CRCs, as ライブラリ作成 reads it.
+                            For i = 0 To NES_CRC_TBLX.nes_crc_tbl.Length - 4 Step 4
+                                If lCrc = (CInt(NES_CRC_TBLX.nes_crc_tbl(i)) << 24 Or CInt(NES_CRC_TBLX.nes_crc_tbl(i + 1)) << 16 Or CInt(NES_CRC_TBLX.nes_crc_tbl(i + 2)) << 8 Or NES_CRC_TBLX.nes_crc_tbl(i + 3)) Then
                                     対象CRC応答 = "OK"
                                     Exit For
                                 End If
@@ -512,8 +513,9 @@ Module Module2
                             Dim lCrc As Integer
                             Dim i As Integer
                             lCrc = ＣＲＣ取得(files(0))
-                            For i = 0 To NES_CRC_TBLX.nes_crc_tbl.Length - 1
-                                If lCrc = NES_CRC_TBLX.nes_crc_tbl(i) Then
+                            ' The table holds 4-byte big-endian CRCs, as ライブラリ作成 reads it.
+                            For i = 0 To NES_CRC_TBLX.nes_crc_tbl.Length - 4 Step 4
+                                If lCrc = (CInt(NES_CRC_TBLX.nes_crc_tbl(i)) << 24 Or CInt(NES_CRC_TBLX.nes_crc_tbl(i + 1)) << 16 Or CInt(NES_CRC_TBLX.nes_crc_tbl(i + 2)) << 8 Or NES_CRC_TBLX.nes_crc_tbl(i + 3)) Then
                                     対象CRC応答 = "OK"
                                     Exit For
                                 End If

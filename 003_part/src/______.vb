@@ -257,17 +257,17 @@ chk_yomikae:
                 Try
                     If コピー_移動_区分 = 0 Then
                         If 置き換えSW = 0 Then
-                            ' AllDialogs shows the Windows progress and error dialogs. DoNothing
-                            ' means a cancel in those dialogs raises no exception.
-                            My.Computer.FileSystem.CopyFile(Entry_filename_path, Save_filename, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                            ' A clash was settled above (deleted, skipped or renamed), so the plain
+                            ' copy writes to a free name.
+                            My.Computer.FileSystem.CopyFile(Entry_filename_path, Save_filename)
                         Else
-                            My.Computer.FileSystem.CopyFile(Entry_filename_path, Save_path_name, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                            My.Computer.FileSystem.CopyFile(Entry_filename_path, Save_path_name)
                         End If
                     Else
                         If 置き換えSW = 0 Then
-                            My.Computer.FileSystem.MoveFile(Entry_filename_path, Save_filename, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                            My.Computer.FileSystem.MoveFile(Entry_filename_path, Save_filename)
                         Else
-                            My.Computer.FileSystem.MoveFile(Entry_filename_path, Save_path_name, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                            My.Computer.FileSystem.MoveFile(Entry_filename_path, Save_path_name)
                         End If
                     End If
                 Catch
