@@ -10,9 +10,11 @@ Public Class ライブラリ作成Tests
     Private ReadOnly sjis As Encoding = Encoding.GetEncoding(932)
 
     Public Sub New()
+        CloseAll()
         File.Delete(Path.Combine(exeDir, "ライブラリー管理.ini"))
         If Directory.Exists(data) Then Directory.Delete(data, True)
         If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        If Directory.Exists(dir & "out") Then Directory.Delete(dir & "out", True)
         Directory.CreateDirectory(data)
         Directory.CreateDirectory(dir)
     End Sub
@@ -63,7 +65,9 @@ Public Class ライブラリ作成Tests
     End Function
 
     Private Shared Sub CloseAll()
-        Application.OpenForms.OfType(Of メインメニュー).Single().Close()
+        For Each menu In Application.OpenForms.OfType(Of メインメニュー).ToArray()
+            menu.Close()
+        Next
     End Sub
 
     ''' <summary>A 32 KB Game Boy ROM titled TESTGB, with its global checksum.</summary>
@@ -120,7 +124,7 @@ Public Class ライブラリ作成Tests
             Assert.Equal("00:00:03", lengths("three.WAV"))
             Assert.Equal("00:01:05", lengths("five.WAV"))
             Dialogs.Find(Of Button)(make, "ライブラリ作成ボタン").PerformClick()
-            Application.OpenForms.OfType(Of メインメニュー).Single().Close()
+            CloseAll()
         End Using
         Dim list = File.ReadAllText(Path.Combine(data, "ライブラリ管理_ミュージック_ディフォルト.txt"), sjis)
         Assert.Contains("three.WAV" & vbTab & "WAV" & vbTab & "00:00:03", list)
@@ -131,7 +135,7 @@ Public Class ライブラリ作成Tests
         File.WriteAllText(Path.Combine(dir, "noise.MP3"), "not a sound")
         Using dialogs As New Dialogs
             Assert.Equal("00:00:00", Found(Search(dialogs, "ミュージック", "MP3"))("noise.MP3"))
-            Application.OpenForms.OfType(Of メインメニュー).Single().Close()
+            CloseAll()
         End Using
     End Sub
 
@@ -169,6 +173,172 @@ Public Class ライブラリ作成Tests
             Assert.Equal({"*GB", "TESTGB"}, Row(make, "g.ZIP").Skip(2).Take(2))
             Assert.Equal({"*GB", "TESTGB"}, Row(make, "g.LZH").Skip(2).Take(2))
             Assert.Equal({"*NES", "OK"}, {Row(make, "n.ZIP")(2), Row(make, "n.ZIP")(6)})
+            CloseAll()
+        End Using
+    End Sub
+
+    Private Function GbFiles(ParamArray names() As String) As String()
+        For Each name In names
+            File.WriteAllBytes(Path.Combine(dir, name), GbRom())
+        Next
+        Return names
+    End Function
+
+    Private Shared Function Opened(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T).Single()
+    End Function
+
+    <Fact>
+    Public Sub TheListIsWrittenReadBackAndItsOptionsKept()
+        GbFiles("a.GB", "b.GB")
+        Using dialogs As New Dialogs
+            Dim make = Search(dialogs, "ゲームＲＯＭ", "GB")
+            Dialogs.Find(Of Button)(make, "ライブラリ作成ボタン").PerformClick()
+            Dialogs.Find(Of ListView)(make, "ListView3").Items.Clear()
+            Dialogs.Find(Of Button)(make, "ライブラリ読込ボタン").PerformClick()
+            Assert.Equal(2, Rows(make).Length)
+            Assert.Equal("2", Dialogs.Find(Of ListView)(make, "ListView2").Items.Cast(Of ListViewItem).Single(Function(r) r.Text = "GB").SubItems(1).Text)
+            Dialogs.Find(Of CheckBox)(make, "終了音").Checked = False
+            CloseAll()
+        End Using
+        Assert.Contains("終了音=0", File.ReadAllText(Path.Combine(exeDir, "ライブラリー管理.ini")))
+    End Sub
+
+    <Fact>
+    Public Sub CheckedRowsAreRemovedOrAddedToTheFavourites()
+        GbFiles("a.GB", "b.GB")
+        Using dialogs As New Dialogs
+            Dim make = Search(dialogs, "ゲームＲＯＭ", "GB")
+            Rows(make)(0).Checked = True
+            dialogs.Answers.Enqueue(DialogResult.Yes)
+            Dialogs.Find(Of Button)(make, "チェック分をリストから削除").PerformClick()
+            Assert.Single(Rows(make))
+            Rows(make)(0).Selected = True
+            Dialogs.Member(Of ToolStripMenuItem)(make, "お気に入りに追加ToolStripMenuItem").PerformClick()
+            CloseAll()
+        End Using
+        Assert.Contains(dir, File.ReadAllText(Path.Combine(data, "ライブラリ管理_お気に入り_ゲームＲＯＭ.txt"), sjis))
+    End Sub
+
+    <Theory>
+    <InlineData("処理をスキップする", "スキップ", "スキップ", "")>
+    <InlineData("無条件に上書きする", "上書完了", "上書完了", "")>
+    <InlineData("ファイルの内容が同じならばスキップする", "スキップ", "別名割当", "-000")>
+    <InlineData("別名に替えて処理する", "別名割当", "別名割当", "-000")>
+    Public Sub CopyingSettlesANameClashAsChosen(choice As String, same As String, other As String, renamed As String)
+        GbFiles("same.GB", "other.GB", "new.GB")
+        Dim output = Directory.CreateDirectory(dir & "out").FullName
+        File.WriteAllBytes(Path.Combine(output, "same.GB"), GbRom())
+        File.WriteAllText(Path.Combine(output, "other.GB"), "old")
+        Using dialogs As New Dialogs
+            Dim make = Search(dialogs, "ゲームＲＯＭ", "GB")
+            For Each r In Rows(make) : r.Checked = True : Next
+            Dialogs.Find(Of Button)(make, "チェック分を指定フォルダにコピー").PerformClick()
+            Dim copy = Opened(Of ライブラリ管理.コピー_移動)()
+            Dialogs.Find(Of TextBox)(copy, "コピー_移動フォルダー名入力").Text = output
+            Dialogs.Find(Of RadioButton)(copy, choice).Checked = True
+            dialogs.Answers.Enqueue(DialogResult.Yes)
+            Dialogs.Find(Of Button)(copy, "コピー_移動開始ボタン").PerformClick()
+            Dim result = Dialogs.Find(Of ListView)(copy, "ListView1").Items.Cast(Of ListViewItem).ToDictionary(Function(r) Path.GetFileName(r.SubItems(2).Text), Function(r) r.SubItems(1).Text)
+            Assert.Equal({same, other, "コピー完了"}, {result("same.GB"), result("other.GB"), result("new.GB")})
+            CloseAll()
+        End Using
+        Assert.Equal(renamed <> "", File.Exists(Path.Combine(output, "other" & renamed & ".GB")) And renamed <> "")
+        Assert.True(File.Exists(Path.Combine(dir, "new.GB")))
+    End Sub
+
+    <Fact>
+    Public Sub MovingTakesTheFileAway()
+        GbFiles("a.GB")
+        Dim output = Directory.CreateDirectory(dir & "out").FullName
+        Using dialogs As New Dialogs
+            Dim make = Search(dialogs, "ゲームＲＯＭ", "GB")
+            Rows(make)(0).Checked = True
+            Dialogs.Find(Of Button)(make, "チェック分を指定フォルダに移動").PerformClick()
+            Dim move = Opened(Of ライブラリ管理.コピー_移動)()
+            Dialogs.Find(Of TextBox)(move, "コピー_移動フォルダー名入力").Text = output
+            dialogs.Answers.Enqueue(DialogResult.Yes)
+            Dialogs.Find(Of Button)(move, "コピー_移動開始ボタン").PerformClick()
+            CloseAll()
+        End Using
+        Assert.False(File.Exists(Path.Combine(dir, "a.GB")))
+        Assert.True(File.Exists(Path.Combine(output, "a.GB")))
+    End Sub
+
+    <Fact>
+    Public Sub DuplicatesAreGroupedAndTheCheckedOnesDeleted()
+        GbFiles("one.GB", "two.GB")
+        File.WriteAllText(Path.Combine(dir, "odd.GB"), "other")
+        File.WriteAllBytes(Path.Combine(dir, "big.GB"), GbRom().Concat(GbRom()).ToArray())
+        Using dialogs As New Dialogs
+            Dim make = Search(dialogs, "ゲームＲＯＭ", "GB")
+            Dialogs.Find(Of Button)(make, "重複ファイルチェックボタン").PerformClick()
+            Dim duplicates = Opened(Of ライブラリ管理.重複チェック)()
+            Dialogs.Find(Of Button)(duplicates, "重複チェック開始ボタン").PerformClick()
+            Dim found = Dialogs.Find(Of ListView)(duplicates, "ListView1").Items.Cast(Of ListViewItem).ToArray()
+            Assert.Equal({"one.GB", "two.GB"}, found.Select(Function(r) Path.GetFileName(r.SubItems(1).Text)).OrderBy(Function(n) n))
+            found.First(Function(r) r.SubItems(1).Text.EndsWith("two.GB")).Checked = True
+            dialogs.Answers.Enqueue(DialogResult.Yes)
+            Dialogs.Find(Of Button)(duplicates, "チェックマーク分のファイルを全て削除する").PerformClick()
+            CloseAll()
+        End Using
+        Assert.False(File.Exists(Path.Combine(dir, "two.GB")))
+        Assert.True(File.Exists(Path.Combine(dir, "one.GB")))
+    End Sub
+
+    <Fact>
+    Public Sub FoldersAreComparedBySizeAndContent()
+        Dim left = Directory.CreateDirectory(Path.Combine(dir, "left")).FullName, right = Directory.CreateDirectory(Path.Combine(dir, "right")).FullName
+        File.WriteAllText(Path.Combine(left, "same"), "x") : File.WriteAllText(Path.Combine(right, "same"), "x")
+        File.WriteAllText(Path.Combine(left, "size"), "x") : File.WriteAllText(Path.Combine(right, "size"), "xx")
+        File.WriteAllText(Path.Combine(left, "data"), "x") : File.WriteAllText(Path.Combine(right, "data"), "y")
+        File.WriteAllText(Path.Combine(left, "only"), "x")
+        Using compare As New ライブラリ管理.フォルダ間比較
+            compare.Show()
+            Dialogs.Find(Of TextBox)(compare, "フォルダ１入力").Text = left
+            Dialogs.Find(Of TextBox)(compare, "フォルダ２入力").Text = right
+            Dialogs.Find(Of Button)(compare, "比較ボタン").PerformClick()
+            Assert.Equal({"data 内容が違います", "only フォルダ１のみ", "size サイズが違います"},
+                         Dialogs.Find(Of ListView)(compare, "ListView1").Items.Cast(Of ListViewItem).Select(Function(r) r.Text & " " & r.SubItems(1).Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PurposesAndFoldersAreEditedAndKept()
+        Using dialogs As New Dialogs
+            Dim make = Search(dialogs, "ゲームＲＯＭ")
+            Dialogs.Find(Of Button)(make, "用途名編集ボタン").PerformClick()
+            Dim purposes = Opened(Of ライブラリ管理.用途名編集)()
+            Dialogs.Find(Of TextBox)(purposes, "用途名入力").Text = "携帯機"
+            Dialogs.Find(Of Button)(purposes, "登録ボタン").PerformClick()
+            Assert.Contains("携帯機", Dialogs.Find(Of ComboBox)(make, "用途名表示").Items.Cast(Of Object).Select(Function(i) i.ToString()))
+            purposes.Close()
+            Dialogs.Find(Of Button)(make, "フォルダー名指定ボタン").PerformClick()
+            Dim folders = Opened(Of ライブラリ管理.フォルダ名指定)()
+            Dialogs.Find(Of TextBox)(folders, "フォルダ名入力").Text = Path.GetTempPath().TrimEnd("/"c)
+            Dialogs.Find(Of Button)(folders, "登録ボタン").PerformClick()
+            folders.Close()
+            CloseAll()
+        End Using
+        Assert.Contains("携帯機", File.ReadAllText(Path.Combine(exeDir, "ライブラリー管理.ini")))
+        Assert.Contains(Path.GetTempPath().TrimEnd("/"c) & vbTab, File.ReadAllText(Path.Combine(data, "ライブラリ管理_フォルダ名指定_ゲームＲＯＭ.txt"), sjis))
+    End Sub
+
+    <Fact>
+    Public Sub TheSearchFindsListedFilesByName()
+        GbFiles("mario.GB", "zelda.GB")
+        Using dialogs As New Dialogs
+            Dim make = Search(dialogs, "ゲームＲＯＭ", "GB")
+            Dialogs.Find(Of Button)(make, "ライブラリ作成ボタン").PerformClick()
+            Dim menu = Application.OpenForms.OfType(Of メインメニュー).Single()
+            Dialogs.Find(Of Button)(menu, "ライブラリ検索ボタン").PerformClick()
+            Dim finder = Opened(Of ライブラリ管理.ライブラリ検索)()
+            Dialogs.Find(Of Button)(finder, "ライブラリ読込ボタン").PerformClick()
+            Dialogs.Find(Of ListView)(finder, "ListView1").Items.Cast(Of ListViewItem).Single(Function(r) r.Text = "GB").Checked = True
+            Dialogs.Find(Of TextBox)(finder, "検索キー入力").Text = "zel"
+            Dialogs.Find(Of RadioButton)(finder, "ファイル名が検索キー").Checked = True
+            Dialogs.Find(Of Button)(finder, "ライブラリ検索ボタン").PerformClick()
+            Assert.Equal({"zelda.GB"}, Dialogs.Find(Of ListView)(finder, "ListView2").Items.Cast(Of ListViewItem).Select(Function(r) Path.GetFileName(r.SubItems(1).Text)))
             CloseAll()
         End Using
     End Sub
