@@ -196,6 +196,24 @@ Public Class Form1Tests
         Assert.True(mono.WaitForExit(30000))
     End Sub
 
+    <Fact>
+    Public Sub TheEncoderTurnsAWavIntoAnMp3()
+        Dim wav = Path.Combine(dir, "song.WAV"), mp3 = Path.Combine(dir, "song.mp3")
+        Using w As New BinaryWriter(File.Create(wav))
+            w.Write(Text.Encoding.ASCII.GetBytes("RIFF")) : w.Write(36 + 44100 * 4) : w.Write(Text.Encoding.ASCII.GetBytes("WAVEfmt "))
+            w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(2)) : w.Write(44100) : w.Write(44100 * 4) : w.Write(CShort(4)) : w.Write(CShort(16))
+            w.Write(Text.Encoding.ASCII.GetBytes("data")) : w.Write(44100 * 4)
+            For i = 0 To 44100 - 1
+                Dim v = CShort(Math.Sin(i / 20.0) * 8000) : w.Write(v) : w.Write(v)
+            Next
+        End Using
+        Dim gogo = GetType(Form1).Assembly.GetType("ＮＳＦ一括高速曲毎変換.Module1").GetMethod("GOGO_RTN")
+        Assert.Equal(0, gogo.Invoke(Nothing, {wav, mp3}))
+        Dim bytes = File.ReadAllBytes(mp3)
+        Assert.True(bytes.Length > 10000)
+        Assert.Equal(&HFF, bytes(0))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each p In Process.GetProcessesByName("pasofami")
             p.Kill()
