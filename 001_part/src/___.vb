@@ -717,7 +717,8 @@ Public Class メイン
             MsgBox("[「" & 実行フォルダ名 & "」に　「ライブラリ管理.exe」がありません")
             Exit Sub
         End If
-        System.Diagnostics.Process.Start(実行フォルダ名 & "\ライブラリ管理.exe")
+        ' Mono's runtime finds the program's .config (its dllmaps) only by a path joined with "/".
+        System.Diagnostics.Process.Start(IO.Path.Combine(実行フォルダ名, "ライブラリ管理.exe"))
     End Sub
 
     Private Sub ライブラリ管理実行ボタン_MouseLeave(sender As Object, e As System.EventArgs) Handles ライブラリ管理実行ボタン.MouseLeave

@@ -695,7 +695,8 @@ Partial Public Class メインメニュー
       MsgBox("[「" & 実行フォルダ名 & "」に　「お気に入り実行.exe」がありません")
       Exit Sub
     End If
-    System.Diagnostics.Process.Start(実行フォルダ名 & "\" & "お気に入り実行.exe")
+    ' Mono's runtime finds the program's .config (its dllmaps) only by a path joined with "/".
+    System.Diagnostics.Process.Start(IO.Path.Combine(実行フォルダ名, "お気に入り実行.exe"))
   End Sub
   Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Dim r As Integer

@@ -172,4 +172,21 @@ Public Class メインメニューTests
             Assert.False(Dialogs.Find(Of CheckBox)(form, "項目の説明表示チェック").Checked)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub StartsTheFavouritesLauncherBesideIt()
+        Using form = Start()
+            Dialogs.Find(Of Button)(form, "お気に入り表示ボタン").PerformClick()
+        End Using
+        Dim launcher As Process = Nothing
+        For i = 1 To 100
+            launcher = Process.GetProcesses().FirstOrDefault(Function(p) File.Exists("/proc/" & p.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains(Path.Combine(exeDir, "お気に入り実行.exe")))
+            If launcher IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.NotNull(launcher)
+        Threading.Thread.Sleep(2000)
+        Assert.False(launcher.HasExited)
+        launcher.Kill()
+    End Sub
 End Class
