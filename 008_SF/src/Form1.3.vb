@@ -164,9 +164,9 @@ Partial Public Class Form1
             MsgBox("ファイル名：" & Path.GetFileName(FILENAME(INDEX)) & vbCrLf & (ROM_FILE.Length / (1024 * 128)) & "Mの書込みできません。（32Mまで)", MsgBoxStyle.Exclamation, "サイズエラー")
             クリア(INDEX)
         Else
-            ' The title at &H7F80 is matched first, so these named images skip the header tests
-            ' below. The image must reach at least &H7F95 bytes here.
-            Select Case SNES_ROM_TITLE(ROM_FILE, &H7F80, 20, INDEX)
+            ' The title at &H7FC0 is matched first, so these named images skip the header tests
+            ' below. The image must reach at least &H7FD5 bytes here.
+            Select Case SNES_ROM_TITLE(ROM_FILE, &H7FC0, 20, INDEX)
                 Case "ADD-ON BASE CASSETE  "
 
                     If メニュー確認(INDEX) = False Then
@@ -174,8 +174,8 @@ Partial Public Class Form1
                         Exit Sub
                     End If
 
-                    Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &H7F80, 20, INDEX)
-                    Label_MODE(INDEX).Text = SNES_ROM_MODE(ROM_FILE, &H7F95, INDEX)
+                    Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &H7FC0, 20, INDEX)
+                    Label_MODE(INDEX).Text = SNES_ROM_MODE(ROM_FILE, &H7FD5, INDEX)
                     Label_ROMSIZE(INDEX).Text = SNES_ROM_SIZE2(ROM_FILE.Length, INDEX)
                     Label_SRAMSIZE(INDEX).Text = "0"
                     ' This image has no save RAM, so column 2 is zeroed directly.
@@ -189,7 +189,7 @@ Partial Public Class Form1
                     End If
 
                 ' These titles are forced to LoROM regardless of the mode byte; their save-RAM
-                ' size is still read from &H7F98.
+                ' size is still read from &H7FD8.
                 Case "WWF SUPER WRESTLEMANI", _
                     "SUPER FORMATION SOCCE", _
                     "SP MOMOTAROU DENTETSU", _
@@ -201,11 +201,11 @@ Partial Public Class Form1
                         Exit Sub
                     End If
 
-                    Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &H7F80, 20, INDEX)
+                    Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &H7FC0, 20, INDEX)
                     Label_MODE(INDEX).Text = "LoROM"
                     Hidden_Sector(INDEX, 0) = 1
                     Label_ROMSIZE(INDEX).Text = SNES_ROM_SIZE2(ROM_FILE.Length, INDEX)
-                    Label_SRAMSIZE(INDEX).Text = SNES_SRAM_SIZE(ROM_FILE, &H7F98, INDEX)
+                    Label_SRAMSIZE(INDEX).Text = SNES_SRAM_SIZE(ROM_FILE, &H7FD8, INDEX)
 
                     'ボタン有効化処理
                     If ブロック数処理(INDEX) = False Then
@@ -219,24 +219,24 @@ Partial Public Class Form1
                     ' LoROM is tried before HiROM, so an image matching both is read as LoROM. The
                     ' size byte must be 7..13, the same range SNES_ROM_SIZE knows, though blocks
                     ' come from the file length.
-                    If (ROM_FILE(&H7F95) = 32 OrElse ROM_FILE(&H7F95) = 35 OrElse _
-                        ROM_FILE(&H7F95) = 48 OrElse ROM_FILE(&H7F95) = 50) AndAlso _
-                       ((ROM_FILE(&H7F97) > 6) AndAlso (ROM_FILE(&H7F97) < 14)) Then 'LoROM
+                    If (ROM_FILE(&H7FD5) = 32 OrElse ROM_FILE(&H7FD5) = 35 OrElse _
+                        ROM_FILE(&H7FD5) = 48 OrElse ROM_FILE(&H7FD5) = 50) AndAlso _
+                       ((ROM_FILE(&H7FD7) > 6) AndAlso (ROM_FILE(&H7FD7) < 14)) Then 'LoROM
 
                         If メニュー確認(INDEX) = False Then
                             クリア(INDEX)
                             Exit Sub
                         End If
 
-                        Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &H7F80, 20, INDEX)
-                        Label_MODE(INDEX).Text = SNES_ROM_MODE(ROM_FILE, &H7F95, INDEX)
+                        Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &H7FC0, 20, INDEX)
+                        Label_MODE(INDEX).Text = SNES_ROM_MODE(ROM_FILE, &H7FD5, INDEX)
                         Label_ROMSIZE(INDEX).Text = SNES_ROM_SIZE2(ROM_FILE.Length, INDEX)
-                        Label_SRAMSIZE(INDEX).Text = SNES_SRAM_SIZE(ROM_FILE, &H7F98, INDEX)
+                        Label_SRAMSIZE(INDEX).Text = SNES_SRAM_SIZE(ROM_FILE, &H7FD8, INDEX)
 
                         ' Mode bytes 35 and 50 pass the LoROM test but are refused here, after the
                         ' labels were filled. Totals are then recomputed up to the previous slot.
-                        If ROM_FILE(&H7F95) = 35 OrElse ROM_FILE(&H7F95) = 50 _
-                                OrElse ROM_FILE(&H7F95) = 53 OrElse ROM_FILE(&H7F95) = 58 Then
+                        If ROM_FILE(&H7FD5) = 35 OrElse ROM_FILE(&H7FD5) = 50 _
+                                OrElse ROM_FILE(&H7FD5) = 53 OrElse ROM_FILE(&H7FD5) = 58 Then
                             MsgBox("特殊チップは動作しません。", MsgBoxStyle.Exclamation, "特殊チップ エラー")
                             クリア(INDEX)
                             F_Bブロック数(INDEX - 1)
@@ -250,24 +250,24 @@ Partial Public Class Form1
                             Exit Sub
                         End If
 
-                    ElseIf (ROM_FILE(&HFFB5) = 33 OrElse ROM_FILE(&HFFB5) = 49 OrElse _
-                        ROM_FILE(&HFFB5) = 58) AndAlso _
-                       ((ROM_FILE(&HFFB7) > 6) AndAlso (ROM_FILE(&HFFB7) < 14)) Then 'HiROM
+                    ElseIf (ROM_FILE(&HFFD5) = 33 OrElse ROM_FILE(&HFFD5) = 49 OrElse _
+                        ROM_FILE(&HFFD5) = 58) AndAlso _
+                       ((ROM_FILE(&HFFD7) > 6) AndAlso (ROM_FILE(&HFFD7) < 14)) Then 'HiROM
 
                         If メニュー確認(INDEX) = False Then
                             クリア(INDEX)
                             Exit Sub
                         End If
 
-                        ' The HiROM header is read at &HFFB5..&HFFD4, so the image must be at
+                        ' The HiROM header is read at &HFFD5..&HFFF4, so the image must be at
                         ' least &HFFD5 bytes long.
                         Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &HFFC0, 20, INDEX)
-                        Label_MODE(INDEX).Text = SNES_ROM_MODE(ROM_FILE, &HFFB5, INDEX)
+                        Label_MODE(INDEX).Text = SNES_ROM_MODE(ROM_FILE, &HFFD5, INDEX)
                         Label_ROMSIZE(INDEX).Text = SNES_ROM_SIZE2(ROM_FILE.Length, INDEX)
-                        Label_SRAMSIZE(INDEX).Text = SNES_SRAM_SIZE(ROM_FILE, &HFFB8, INDEX)
+                        Label_SRAMSIZE(INDEX).Text = SNES_SRAM_SIZE(ROM_FILE, &HFFD8, INDEX)
                         ' Of the mode bytes accepted for HiROM, only 58 is refused here.
-                        If ROM_FILE(&HFFB5) = 35 OrElse ROM_FILE(&HFFB5) = 50 _
-                                OrElse ROM_FILE(&HFFB5) = 53 OrElse ROM_FILE(&HFFB5) = 58 Then
+                        If ROM_FILE(&HFFD5) = 35 OrElse ROM_FILE(&HFFD5) = 50 _
+                                OrElse ROM_FILE(&HFFD5) = 53 OrElse ROM_FILE(&HFFD5) = 58 Then
                             MsgBox("特殊チップは動作しません。", MsgBoxStyle.Exclamation, "特殊チップ エラー")
                             クリア(INDEX)
                             F_Bブロック数(INDEX - 1)
@@ -287,14 +287,14 @@ Partial Public Class Form1
                         ' Mode byte 128 with &H7FD9 equal to 0 or 128 is charged a fixed 8Mbit (2
                         ' blocks) and no save RAM. Otherwise a 16-byte title and the bit-counted
                         ' size at &H7FD0 are used.
-                        If ROM_FILE(&H7F95) = 128 AndAlso (ROM_FILE(&H7FD9) = 0 OrElse ROM_FILE(&H7FD9) = 128) Then
+                        If ROM_FILE(&H7FD5) = 128 AndAlso (ROM_FILE(&H7FD9) = 0 OrElse ROM_FILE(&H7FD9) = 128) Then
 
                             If メニュー確認(INDEX) = False Then
                                 クリア(INDEX)
                                 Exit Sub
                             End If
 
-                            Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &H7F80, 20, INDEX)
+                            Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &H7FC0, 20, INDEX)
                             Label_MODE(INDEX).Text = SNES_ROM_MODE(ROM_FILE, &H7FD8, INDEX)
                             Label_ROMSIZE(INDEX).Text = "2 (8Mbit)"
                             Hidden_Sector(INDEX, 1) = 2
@@ -314,7 +314,7 @@ Partial Public Class Form1
                                 Exit Sub
                             End If
 
-                            Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &H7F80, 15, INDEX)
+                            Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &H7FC0, 15, INDEX)
                             Label_MODE(INDEX).Text = SNES_ROM_MODE(ROM_FILE, &H7FD8, INDEX)
                             Label_ROMSIZE(INDEX).Text = BS_ROM_SIZE(ROM_FILE, &H7FD0, INDEX)
                             Label_SRAMSIZE(INDEX).Text = "0 (0Kbit)"
@@ -330,7 +330,7 @@ Partial Public Class Form1
                     ElseIf (ROM_FILE(&HFFD8) = 33 OrElse ROM_FILE(&HFFD8) = 49) AndAlso _
                        (ROM_FILE(&HFFDA) = 0 OrElse ROM_FILE(&HFFDA) = 51 OrElse ROM_FILE(&HFFDA) = 255) Then
 
-                        If ROM_FILE(&HFFB5) = 128 AndAlso (ROM_FILE(&HFFD9) = 0 OrElse ROM_FILE(&HFFD9) = 128) Then
+                        If ROM_FILE(&HFFD5) = 128 AndAlso (ROM_FILE(&HFFD9) = 0 OrElse ROM_FILE(&HFFD9) = 128) Then
                             If メニュー確認(INDEX) = False Then
                                 クリア(INDEX)
                                 Exit Sub

@@ -1,3 +1,4 @@
+Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -871,5 +872,146 @@ Partial Public Class Form1
         ListView1.EnsureVisible(ListView1.Items.Count - 1)
     End Sub
 
+
+    ''' <summary>One bus write: data at addr, between the control port values cnt1 and cnt2.</summary>
+    Public Sub One_Command(ByVal addr As Integer, ByVal data As Integer, ByVal cnt1 As Integer, ByVal cnt2 As Integer)
+        Dim CMD() As Byte = {&H31, CByte(addr And &HFF), &H32, CByte((addr >> 8) And &HFF), &H34, CByte((addr >> 16) And &HFF), _
+                             &H87, &H33, CByte(cnt1), &H30, CByte(data And &HFF), &H33, CByte(cnt2)}
+        Call カメレオンコマンド書込(CMD, CMD.Length)
+    End Sub
+
+    ''' <summary>The flash unlock cycle, then the command: &amp;HAA at +&amp;HAAAA, &amp;H55 at +&amp;H5554, cmd at +&amp;HAAAA.</summary>
+    Public Sub Three_Command(ByVal BANK_ADDR As Integer, ByVal cmd As Integer)
+        Call One_Command(BANK_ADDR + &HAAAA, &HAA, 15, 7)
+        Call One_Command(BANK_ADDR + &H5554, &H55, 15, 7)
+        Call One_Command(BANK_ADDR + &HAAAA, cmd, 15, 7)
+    End Sub
+
+    ''' <summary>Writes W_DATA from offset on (128 bytes, or to its end) at BANK_ADDR + offset, one bus write a byte.</summary>
+    Public Sub WRITE_128BYTE(ByVal BANK_ADDR As Integer, ByVal offset As Integer, ByVal W_DATA() As Byte)
+        Dim count As Integer = Math.Min(128, W_DATA.Length - offset)
+        Dim CMD(count * 13 - 1) As Byte
+        For i As Integer = 0 To count - 1
+            Dim addr As Integer = BANK_ADDR + offset + i
+            Dim one() As Byte = {&H31, CByte(addr And &HFF), &H32, CByte((addr >> 8) And &HFF), &H34, CByte((addr >> 16) And &HFF), _
+                                 &H87, &H33, 15, &H30, W_DATA(offset + i), &H33, 7}
+            Array.Copy(one, 0, CMD, i * 13, 13)
+        Next
+        Call カメレオンコマンド書込(CMD, CMD.Length)
+    End Sub
+
+    ''' <summary>Writes a 32 KB block as 128-byte pages, each after its own program command.</summary>
+    Public Sub WRITE_8000h_BYTE(ByVal BANK_ADDR As Integer, ByVal offset As Integer, ByVal W_DATA() As Byte)
+        For page As Integer = offset To Math.Min(offset + &H8000, W_DATA.Length) - 1 Step 128
+            Call Three_Command(BANK_ADDR, &HA0)
+            Call WRITE_128BYTE(BANK_ADDR, page, W_DATA)
+        Next
+    End Sub
+
+    ''' <summary>Reads SIZE bytes from ADDR into データ１, the way セーブ読書.ROM読込_FILE reads (mode 0: 32 KB banks in a row).</summary>
+    Public Sub ROM_SRAM読込(ByVal MODE As Integer, ByVal ADDR As Integer, ByVal SIZE As Integer, ByVal CNT As Integer)
+        ReDim データ１(SIZE - 1)
+        セーブ読書.ROM読込_FILE(データ１, ADDR, SIZE, MODE)
+    End Sub
+
+    ''' <summary>The CRC-32 of data(first) to data(last), as 8 hex digits. CRC32Table is made on first use.</summary>
+    Public Function CRC計算(ByVal data() As Byte, ByVal first As Integer, ByVal last As Integer) As String
+        If CRC32Table(1) = 0 Then
+            For n As Integer = 0 To 255
+                Dim c As UInteger = CUInt(n)
+                For k As Integer = 0 To 7
+                    c = If((c And 1UI) <> 0, &HEDB88320UI Xor (c >> 1), c >> 1)
+                Next
+                CRC32Table(n) = CInt(c)
+            Next
+        End If
+        Dim crc As UInteger = &HFFFFFFFFUI
+        For i As Integer = first To last
+            crc = CUInt(CRC32Table(CInt((crc Xor data(i)) And &HFFUI))) Xor (crc >> 8)
+        Next
+        Return Hex(crc Xor &HFFFFFFFFUI).PadLeft(8, "0"c)
+    End Function
+
+    ''' <summary>A hex dump of データ１ into the log: the address, 16 bytes and their characters a line.</summary>
+    Public Sub ダンプ表示2(ByVal start As Integer, ByVal size As Integer)
+        For line As Integer = start To start + size - 1 Step 16
+            Dim hex16 As String = "", text As String = ""
+            For i As Integer = line To Math.Min(line + 15, start + size - 1)
+                hex16 &= 表示１６進文字列(データ１(i)) & " "
+                text &= 表示文字列(データ１(i))
+            Next
+            ListView1.Items.Add(New ListViewItem(Hex(line).PadLeft(6, "0"c) & " " & hex16.PadRight(48) & text))
+        Next
+        ListView1.EnsureVisible(ListView1.Items.Count - 1)
+    End Sub
+
+    ''' <summary>Saves data through SaveFileDialog1; False when the user cancels.</summary>
+    Public Function ファイル保存(ByVal data() As Byte, ByVal name As String, ByVal filter As String) As Boolean
+        SaveFileDialog1.FileName = Trim(name)
+        SaveFileDialog1.Filter = filter
+        If SaveFileDialog1.ShowDialog(Me) <> DialogResult.OK Then Return False
+        File.WriteAllBytes(SaveFileDialog1.FileName, data)
+        Return True
+    End Function
+
+    ''' <summary>Reads the file chosen in an open dialog into WriteData; ファイルデータ tells whether one was chosen.</summary>
+    Public Sub 書き込むファイル(ByVal filter As String)
+        Using dialog As New OpenFileDialog
+            dialog.Filter = filter
+            ファイルデータ = dialog.ShowDialog(Me) = DialogResult.OK
+            If ファイルデータ Then WriteData = File.ReadAllBytes(dialog.FileName)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' SFメモリ書換: the set slots one after another, each in its F blocks of 512 KB, then the boot
+    ''' sectors, the menu directory (several games), both flash chips with their CRC checks, and the
+    ''' save RAM cleared.
+    ''' </summary>
+    Private Sub Button_書換_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_書換.Click
+        Dim CUNT As Integer = 0
+        Do While CUNT < 8 AndAlso ROM_SET(CUNT)
+            CUNT += 1
+        Loop
+        If CUNT = 0 Then
+            MsgBox("書込むSMCファイルをセットして下さい")
+            Exit Sub
+        End If
+        書込中SW = 1
+        マルチカート作成中 = 1
+        Dim F合計 As Integer = 0
+        For i As Integer = 0 To CUNT - 1
+            F合計 += Hidden_Sector(i, 1)
+        Next
+        ReDim SFM_FILE_CONB(F合計 * &H80000 - 1)
+        For i As Integer = 0 To SFM_FILE_CONB.Length - 1
+            SFM_FILE_CONB(i) = &HFF
+        Next
+        Dim 位置 As Integer = 0
+        For i As Integer = 0 To CUNT - 1
+            Dim rom() As Byte = SMC_ROM_FILE(i)
+            Dim ヘッダー As Integer = If(rom.Length Mod 4096 = 512, 512, 0)
+            Array.Copy(rom, ヘッダー, SFM_FILE_CONB, 位置, Math.Min(rom.Length - ヘッダー, Hidden_Sector(i, 1) * &H80000))
+            位置 += Hidden_Sector(i, 1) * &H80000
+        Next
+        隠しセクター(CUNT)
+        If CUNT > 1 Then マルチメニュー(CUNT)
+        フラッシュ書込み(SFM_FILE_CONB, Hidden_Sector_C0, Hidden_Sector_E0, True)
+        If カセット認識エラー = False Then SRAMクリア()
+        書込中SW = 0
+        マルチカート作成中 = 0
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ListView1.Items.Clear()
+    End Sub
+
+    Private Sub セーブ読み書きToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles セーブ読み書きToolStripMenuItem.Click
+        セーブ読書.Show()
+    End Sub
+
+    Private Sub スーファミToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles スーファミToolStripMenuItem.Click
+        スーファミターボ読書.Show()
+    End Sub
 
 End Class
