@@ -4,12 +4,13 @@
    written at the address, 0x40 one byte read there, 0x60 a block read (length in the next 3 bytes,
    then 4 more bytes). Reads come back through DLL_USB_READ.
    The cassette: mapper registers $2400-$2407 ($2400 reads 7D; writing 80+n there selects game n,
-   whose setting comes from chip 1's hidden sector), two 2 MB flash chips at $C00000 and $E00000
+   whose setting, read back at $2401 and $2404-$2407, comes from chip 1's hidden sector), two 2 MB flash chips at $C00000 and $E00000
    with the unlock cycle (AA at +AAAA, 55 at +5554, command at +AAAA: 90 ID, 70 status, F0 reset,
    80 10 chip erase, A0 program 128 bytes, 99 write 128 bytes of the hidden sector; a plain 75
    reads the hidden sector at +FF00), and 32 KB of save RAM at $700000 (LoROM) and $306000-
    (HiROM banks), from the selected game's save block on. All is kept in files in $SFMEMORY_DIR
-   (default: sfmemory beside this library); a folder that can't be made means no board. */
+   (default: sfmemory beside this library); a folder that can't be made means no board, and with
+   $SFMEMORY_WORN set the chips no longer erase. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <stdio.h>
@@ -25,7 +26,7 @@ static struct {
     int mode, step, erase, program, hidden_write;
 } chip[2];
 enum { READ, ID, STATUS, HIDDEN };
-static unsigned char sram[SRAM], regs[8], queue[0x40000];
+static unsigned char sram[SRAM], regs[8], state[8], queue[0x40000];
 static int addr, next_read, queued, taken, sram_base;
 static char folder[4096];
 
@@ -63,7 +64,7 @@ static void command(int c, int d)
     case 0x70: chip[c].mode = STATUS; break;
     case 0xF0: chip[c].mode = READ; break;
     case 0x80: chip[c].erase = 1; return;
-    case 0x10: if (chip[c].erase) memset(chip[c].mem, 0xFF, CHIP); break;
+    case 0x10: if (chip[c].erase && !getenv("SFMEMORY_WORN")) memset(chip[c].mem, 0xFF, CHIP); break;
     case 0xA0: chip[c].program = 128; break;
     case 0x99: chip[c].hidden_write = 128; break;
     }
@@ -76,12 +77,12 @@ static void bus_write(int a, int d)
         regs[a - 0x2400] = d;
         if (a == 0x2400 && d >= 0x80) {                      /* select game n */
             int n = d & 7;
-            regs[1] = n << 4;
-            regs[4] = chip[0].hidden[n * 8];
-            regs[5] = chip[0].hidden[n * 8 + 2];
-            regs[6] = chip[0].hidden[n * 8 + 4];
-            regs[7] = chip[0].hidden[n * 8 + 6];
-            sram_base = (regs[7] & 0x0F) * 0x800;
+            state[1] = n << 4;
+            state[4] = chip[0].hidden[n * 8];
+            state[5] = chip[0].hidden[n * 8 + 2];
+            state[6] = chip[0].hidden[n * 8 + 4];
+            state[7] = chip[0].hidden[n * 8 + 6];
+            sram_base = (state[7] & 0x0F) * 0x800;
         }
         return;
     }
@@ -103,7 +104,8 @@ static void bus_write(int a, int d)
 static int bus_read(int a)
 {
     if (a == 0x2400) return 0x7D;
-    if (a > 0x2400 && a <= 0x2407) return regs[a - 0x2400];
+    if (a == 0x2401) return state[1] | (regs[1] & 0x0F);          /* the selected game in the high nibble */
+    if (a > 0x2401 && a <= 0x2407) return a >= 0x2404 ? state[a - 0x2400] : regs[a - 0x2400];
     if (a >= 0xC00000) {
         int c = a >= 0xE00000, off = a & (CHIP - 1);
         switch (chip[c].mode) {

@@ -922,12 +922,12 @@ Partial Public Class Form1
                 For k As Integer = 0 To 7
                     c = If((c And 1UI) <> 0, &HEDB88320UI Xor (c >> 1), c >> 1)
                 Next
-                CRC32Table(n) = CInt(c)
+                CRC32Table(n) = BitConverter.ToInt32(BitConverter.GetBytes(c), 0)
             Next
         End If
         Dim crc As UInteger = &HFFFFFFFFUI
         For i As Integer = first To last
-            crc = CUInt(CRC32Table(CInt((crc Xor data(i)) And &HFFUI))) Xor (crc >> 8)
+            crc = BitConverter.ToUInt32(BitConverter.GetBytes(CRC32Table(CInt((crc Xor data(i)) And &HFFUI))), 0) Xor (crc >> 8)
         Next
         Return Hex(crc Xor &HFFFFFFFFUI).PadLeft(8, "0"c)
     End Function

@@ -1,0 +1,149 @@
+Imports System.IO
+Imports System.Text
+Imports Form1 = SFメモリカセット書換.Form1
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>008 against the board and cassette stand-in, which keeps its chips in a folder of the test's.</summary>
+Public Class Form1Tests
+    Implements IDisposable
+
+    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "008test")
+    Private ReadOnly cassette As String = Path.Combine(Path.GetTempPath(), "008test", "cassette")
+    Private ReadOnly dialogs As New Dialogs
+
+    Public Sub New()
+        For Each f In Application.OpenForms.Cast(Of Form).ToArray() : f.Dispose() : Next
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("SFMEMORY_DIR", cassette)
+        Environment.SetEnvironmentVariable("SFMEMORY_WORN", Nothing)
+    End Sub
+
+    ''' <summary>A LoROM image: the title at $7FC0, map mode $20, the ROM size code and the SRAM size code.</summary>
+    Private Function Rom(name As String, title As String, size As Integer, Optional sram As Byte = 1) As String
+        Dim image(size - 1) As Byte
+        For i = 0 To size - 1 Step 997 : image(i) = CByte(i Mod 251) : Next
+        Encoding.ASCII.GetBytes(title.PadRight(21)).CopyTo(image, &H7FC0)
+        image(&H7FD5) = &H20 : image(&H7FD7) = CByte(Math.Log(size \ 1024, 2)) : image(&H7FD8) = sram
+        Dim file = Path.Combine(dir, name)
+        IO.File.WriteAllBytes(file, image)
+        Return file
+    End Function
+
+    Private Function Start() As Form1
+        Dim now = Date.Now
+        SetCommandLine(GetType(Form1), String.Format("10{0:000}{1:000}{2:000}", now.Second + 10, now.Minute + 10, now.Hour + 10))
+        ' The other forms reach Form1 through its default instance, as the program does.
+        Dim forms = GetType(Form1).Assembly.GetType("SFメモリカセット書換.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+        Dim form = CType(forms.GetType().GetProperty("Form1").GetValue(forms), Form1)
+        form.Show()
+        ' Mono repaints the bar each time its Step is set; hidden, a write takes seconds, not minutes.
+        Dialogs.Find(Of ProgressBar)(form, "ProgressBar1").Visible = False
+        Return form
+    End Function
+
+    Private Shared Sub Drop(form As Form, handler As String, file As String)
+        Dim e As New DragEventArgs(New DataObject(DataFormats.FileDrop, {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+        Dialogs.Raise(form, handler, Nothing, e)
+    End Sub
+
+    Private Shared Function Log(form As Form) As String()
+        Return Dialogs.Find(Of ListView)(form, "ListView1").Items.Cast(Of ListViewItem).Select(Function(r) r.Text).ToArray()
+    End Function
+
+    Private Shared Function Text(form As Form, name As String) As String
+        Return Dialogs.Find(Of Control)(form, name).Text
+    End Function
+
+    <Fact>
+    Public Sub ConnectsAndDisconnectsTheBoard()
+        Dim form = Start()
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ接続").PerformClick()
+        Assert.Contains("ＰＩＣ３２ＵＳＢ吸い出し機を使用出来ます", Log(form))
+        Assert.True(Dialogs.Find(Of Button)(form, "Button_書換").Enabled)
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ切断").PerformClick()
+        Assert.Contains("ＰＩＣ３２ＵＳＢ吸い出し機の使用を終了しました", Log(form))
+        Dialogs.Find(Of Button)(form, "Button1").PerformClick()
+        Assert.Empty(Log(form))
+    End Sub
+
+    <Fact>
+    Public Sub AFailedConnectSaysSo()
+        Environment.SetEnvironmentVariable("SFMEMORY_DIR", "/proc/no/board")
+        Dim form = Start()
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ接続").PerformClick()
+        Assert.Equal({"ＰＩＣ３２ＵＳＢ吸い出し機を使用出来ません"}, Log(form))
+        Assert.False(Dialogs.Find(Of Button)(form, "Button_書換").Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub LoadsGamesIntoTheSlotsWithinTheirLimits()
+        Dim form = Start()
+        Drop(form, "TextBox_DragDrop1", Rom("early.sfc", "TOO EARLY", &H80000))
+        Assert.Contains("「menu / 1」にROMタイトル「MENU PROGRAM」のsmcファイルをセットして下さい。", String.Join("", dialogs.Texts))
+        Drop(form, "TextBox_DragDrop0", Rom("menu.sfc", "MENU PROGRAM", &H80000))
+        Drop(form, "TextBox_DragDrop1", Rom("game.smc", "TEST GAME", &H100000, 3))
+        Assert.Equal({"MENU PROGRAM         ", "TEST GAME            "}, {Text(form, "Label_TITLE0"), Text(form, "Label_TITLE1")})
+        Assert.Equal({"2 (8Mbit)", "4 (64Kbit)"}, {Text(form, "Label_ROMSIZE1"), Text(form, "Label_SRAMSIZE1")})
+        Assert.Equal("3/8", Text(form, "Label_ROMTOTAL"))
+        Assert.Equal("game", Text(form, "TextBox_bitmap1"))
+        Drop(form, "TextBox_DragDrop2", Rom("huge.sfc", "TOO BIG", &H400000))
+        Assert.Contains("Fブロックの合計が8ブロック以上は書込みできません。", String.Join("", dialogs.Texts))
+        Assert.Equal("", Text(form, "TextBox_index2"))
+    End Sub
+
+    <Fact>
+    Public Sub ChecksATitleBitmap()
+        Dim form = Start()
+        Dim bmp = Path.Combine(dir, "title.bmp")
+        File.WriteAllBytes(bmp, CType(GetType(Form1).Assembly.GetType("SFメモリカセット書換.Module1").GetMethod("BMP文字変換").Invoke(Nothing, {"タイトル"}), Byte()))
+        Drop(form, "TextBox_DragDrop11", bmp)
+        Assert.Empty(dialogs.Texts)
+        File.WriteAllText(bmp, "not a picture")
+        Drop(form, "TextBox_DragDrop11", bmp)
+        Assert.Contains("ビットマップファイルではありません。", String.Join("", dialogs.Texts))
+    End Sub
+
+    <Fact>
+    Public Sub WritesTheCassetteAndTheSaveFormListsTheGames()
+        Dim form = Start()
+        Drop(form, "TextBox_DragDrop0", Rom("menu.sfc", "MENU PROGRAM", &H80000))
+        Drop(form, "TextBox_DragDrop1", Rom("game.sfc", "TEST GAME", &H80000))
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ接続").PerformClick()
+        Dialogs.Find(Of Button)(form, "Button_書換").PerformClick()
+        Dim written = String.Join(vbLf, Log(form))
+        Assert.Contains("C00000エリア : ブートセクター書込完了 [CRC32一致]", written)
+        Assert.Contains("C00000エリア : 書込完了 [CRC32一致]", written)
+        Assert.Contains("セーブデータ : クリア完了 [CRC32一致]", written)
+        Dialogs.Member(Of ToolStripMenuItem)(form, "セーブ読み書きToolStripMenuItem").PerformClick()
+        Dim saves = Application.OpenForms.OfType(Of SFメモリカセット書換.セーブ読書).Single()
+        Dialogs.Find(Of Button)(saves, "Button_ROM読込").PerformClick()
+        Dim games = Dialogs.Find(Of ListView)(saves, "ListView_SFM_MENU").Items.Cast(Of ListViewItem).Select(Function(r) r.SubItems(1).Text.Split(Chr(0))(0).TrimEnd()).ToArray()
+        Assert.Equal({"メニュー", "TEST GAME"}, games)
+        Dialogs.Find(Of ListView)(saves, "ListView_SFM_MENU").Items(1).Selected = True
+        Dialogs.Find(Of CheckBox)(saves, "CheckBox_保存").Checked = False
+        Dialogs.Find(Of Button)(saves, "Button2_読込").PerformClick()
+        Assert.Equal(form.CRC計算(New Byte(&H7FF) {}, 0, &H7FF), Text(saves, "Label_R_CRC"))
+        saves.Close()
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ切断").PerformClick()
+        Assert.Equal(&H80000 + &H7FC0, Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(cassette, "chip_c00000.bin"))).IndexOf("TEST GAME", &H80000))
+    End Sub
+
+    <Fact>
+    Public Sub AChipThatNoLongerErasesFailsTheCrc()
+        Directory.CreateDirectory(cassette)
+        File.WriteAllBytes(Path.Combine(cassette, "chip_c00000.bin"), New Byte(&H1FFFFF) {})
+        Environment.SetEnvironmentVariable("SFMEMORY_WORN", "1")
+        Dim form = Start()
+        Drop(form, "TextBox_DragDrop0", Rom("game.sfc", "TEST GAME", &H80000))
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ接続").PerformClick()
+        Dialogs.Find(Of Button)(form, "Button_書換").PerformClick()
+        Assert.Contains("C00000エリア : 書込ファイルとCRC32が一致しません。[エラー]", Log(form))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.Cast(Of Form).ToArray() : f.Close() : Next
+        dialogs.Dispose()
+    End Sub
+End Class
