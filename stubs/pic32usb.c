@@ -10,7 +10,9 @@
    reads the hidden sector at +FF00), and 32 KB of save RAM at $700000 (LoROM) and $306000-
    (HiROM banks), from the selected game's save block on. All is kept in files in $SFMEMORY_DIR
    (default: sfmemory beside this library); a folder that can't be made means no board, and with
-   $SFMEMORY_WORN set the chips no longer erase. */
+   $SFMEMORY_WORN set the chips no longer erase. With $SFMEMORY_TURBO set, a スーファミターボ adapter
+   sits on the board instead: its banks $00-$7F ($8000-$FFFF each; the adapter at $00, side A at
+   $20, side B at $40, their save RAM at $60 and $70) are kept in turbo.bin. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <stdio.h>
@@ -29,6 +31,8 @@ enum { READ, ID, STATUS, HIDDEN };
 static unsigned char sram[SRAM], regs[8], state[8], queue[0x40000];
 static int addr, next_read, queued, taken, sram_base;
 static char folder[4096];
+static unsigned char turbo[0x400000];
+static int is_turbo;
 
 static void file(const char *name, void *data, size_t size, int save)
 {
@@ -47,6 +51,7 @@ static void files(int save)
     file("hidden_c00000.bin", chip[0].hidden, 256, save);
     file("hidden_e00000.bin", chip[1].hidden, 256, save);
     file("sram.bin", sram, SRAM, save);
+    if (is_turbo) file("turbo.bin", turbo, sizeof turbo, save);
 }
 
 static int sram_offset(int a)
@@ -73,6 +78,7 @@ static void command(int c, int d)
 
 static void bus_write(int a, int d)
 {
+    if (is_turbo && a >= 0x608000 && a < 0x800000 && (a & 0x8000)) { turbo[(a >> 16) * 0x8000 + (a & 0x7FFF)] = d; return; }
     if (a >= 0x2400 && a <= 0x2407) {
         regs[a - 0x2400] = d;
         if (a == 0x2400 && d >= 0x80) {                      /* select game n */
@@ -103,6 +109,7 @@ static void bus_write(int a, int d)
 
 static int bus_read(int a)
 {
+    if (is_turbo && a < 0x800000 && (a & 0x8000)) return turbo[(a >> 16) * 0x8000 + (a & 0x7FFF)];
     if (a == 0x2400) return 0x7D;
     if (a == 0x2401) return state[1] | (regs[1] & 0x0F);          /* the selected game in the high nibble */
     if (a > 0x2401 && a <= 0x2407) return a >= 0x2404 ? state[a - 0x2400] : regs[a - 0x2400];
@@ -142,6 +149,8 @@ int DLL_USB_INIT(int *handle, unsigned char *firmware, unsigned char *mode)
     memset(chip[0].mem, 0xFF, CHIP); memset(chip[1].mem, 0xFF, CHIP);
     memset(chip[0].hidden, 0xFF, 256); memset(chip[1].hidden, 0xFF, 256);
     memset(sram, 0, SRAM);
+    memset(turbo, 0xFF, sizeof turbo);
+    is_turbo = getenv("SFMEMORY_TURBO") != NULL;
     files(0);
     queued = taken = sram_base = 0;
     *handle = 1;

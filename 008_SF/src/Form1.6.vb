@@ -947,7 +947,8 @@ Partial Public Class Form1
 
     ''' <summary>Saves data through SaveFileDialog1; False when the user cancels.</summary>
     Public Function ファイル保存(ByVal data() As Byte, ByVal name As String, ByVal filter As String) As Boolean
-        SaveFileDialog1.FileName = Trim(name)
+        ' The name is cut at its first NUL, as the Windows dialog shows it; Mono refuses a NUL in a path.
+        SaveFileDialog1.FileName = Trim(name.Split(Chr(0))(0))
         SaveFileDialog1.Filter = filter
         If SaveFileDialog1.ShowDialog(Me) <> DialogResult.OK Then Return False
         File.WriteAllBytes(SaveFileDialog1.FileName, data)

@@ -122,12 +122,48 @@ Public Class Form1Tests
         Dim games = Dialogs.Find(Of ListView)(saves, "ListView_SFM_MENU").Items.Cast(Of ListViewItem).Select(Function(r) r.SubItems(1).Text.Split(Chr(0))(0).TrimEnd()).ToArray()
         Assert.Equal({"メニュー", "TEST GAME"}, games)
         Dialogs.Find(Of ListView)(saves, "ListView_SFM_MENU").Items(1).Selected = True
-        Dialogs.Find(Of CheckBox)(saves, "CheckBox_保存").Checked = False
-        Dialogs.Find(Of Button)(saves, "Button2_読込").PerformClick()
-        Assert.Equal(form.CRC計算(New Byte(&H7FF) {}, 0, &H7FF), Text(saves, "Label_R_CRC"))
+        Dim save = SaveRoundTrip(form, saves, "Button_書込", "Button2_読込", &H800)
+        Assert.Equal({form.CRC計算(save, 0, &H7FF), form.CRC計算(save, 0, &H7FF)}, {Text(saves, "Label_W_CRC"), Text(saves, "Label_R_CRC")})
         saves.Close()
         Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ切断").PerformClick()
         Assert.Equal(&H80000 + &H7FC0, Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(cassette, "chip_c00000.bin"))).IndexOf("TEST GAME", &H80000))
+    End Sub
+
+    ''' <summary>Writes a .srm of that size through the save form's write button, reads it back to a .srm through its read button.</summary>
+    Private Function SaveRoundTrip(form As Form1, saves As Form, write As String, read As String, size As Integer) As Byte()
+        Dim save(size - 1) As Byte
+        For i = 0 To size - 1 : save(i) = CByte((i * 7) Mod 256) : Next
+        File.WriteAllBytes(Path.Combine(dir, "in.srm"), save)
+        dialogs.Answers.Enqueue(DialogResult.Yes) : dialogs.Answers.Enqueue(Path.Combine(dir, "in.srm"))
+        Dialogs.Find(Of Button)(saves, write).PerformClick()
+        Assert.Contains(Log(form), Function(line) line.Replace(" ", "").Contains("書込完了[CRC32一致]"))
+        dialogs.Answers.Enqueue(Path.Combine(dir, "out.srm"))
+        Dialogs.Find(Of Button)(saves, read).PerformClick()
+        Assert.Equal(save, File.ReadAllBytes(Path.Combine(dir, "out.srm")))
+        Return save
+    End Function
+
+    <Fact>
+    Public Sub ReadsAndWritesATurboCassettesSave()
+        Dim bus(&H3FFFFF) As Byte
+        Encoding.ASCII.GetBytes("ADD-ON BASE CASSETE  ").CopyTo(bus, &H7FC0)
+        Encoding.ASCII.GetBytes("BANDAI SFC-ADX  POYO POYO     ").CopyTo(bus, &H20 * &H8000)
+        bus(&H20 * &H8000 + &H36) = 1 : bus(&H20 * &H8000 + &H37) = 2
+        Directory.CreateDirectory(cassette)
+        File.WriteAllBytes(Path.Combine(cassette, "turbo.bin"), bus)
+        Environment.SetEnvironmentVariable("SFMEMORY_TURBO", "1")
+        Try
+            Dim form = Start()
+            Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ接続").PerformClick()
+            Dialogs.Member(Of ToolStripMenuItem)(form, "スーファミToolStripMenuItem").PerformClick()
+            Dim turbo = Application.OpenForms.OfType(Of SFメモリカセット書換.スーファミターボ読書).Single()
+            Dialogs.Find(Of Button)(turbo, "Button_情報取得").PerformClick()
+            Dim rows = Dialogs.Find(Of ListView)(turbo, "ListView1").Items.Cast(Of ListViewItem).Select(Function(r) r.SubItems(1).Text.TrimEnd()).ToArray()
+            Assert.Equal({"POYO POYO", "(カセットなし)"}, rows)
+            SaveRoundTrip(form, turbo, "Button_書込", "Button_読込", &H1000)
+        Finally
+            Environment.SetEnvironmentVariable("SFMEMORY_TURBO", Nothing)
+        End Try
     End Sub
 
     <Fact>

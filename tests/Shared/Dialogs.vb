@@ -8,7 +8,7 @@ Public Class Dialogs
     Implements IDisposable
 
     Public ReadOnly Texts As New List(Of String)
-    ''' <summary>The answers given in turn: a DialogResult, or the text typed into an InputBox.</summary>
+    ''' <summary>The answers given in turn: a DialogResult, the text typed into an InputBox, or a file dialog's path.</summary>
     Public ReadOnly Answers As New Queue(Of Object)
     Private WithEvents Timer1 As New Timer With {.Interval = 30, .Enabled = True}
 
@@ -18,7 +18,12 @@ Public Class Dialogs
             Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Texts.Add(If(text IsNot Nothing, CStr(text.GetValue(f)), f.Text))
             Dim answer As Object = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
-            If TypeOf answer Is String Then
+            If TypeOf answer Is String AndAlso Not Controls(f).OfType(Of TextBox).Any() Then
+                ' A file dialog: the path goes into its file-name box, then its Open/Save button.
+                Controls(f).Where(Function(c) c.GetType() Is GetType(ComboBox)).ElementAt(1).Text = CStr(answer)
+                Controls(f).OfType(Of Button).ElementAt(1).PerformClick()
+                Continue For
+            ElseIf TypeOf answer Is String Then
                 Dim box = Controls(f).OfType(Of TextBox).First()
                 box.Text = CStr(answer)
                 answer = DialogResult.OK
