@@ -88,9 +88,15 @@ Public Class Form1Tests
         Assert.Equal({"2 (8Mbit)", "4 (64Kbit)"}, {Text(form, "Label_ROMSIZE1"), Text(form, "Label_SRAMSIZE1")})
         Assert.Equal("3/8", Text(form, "Label_ROMTOTAL"))
         Assert.Equal("game", Text(form, "TextBox_bitmap1"))
-        Drop(form, "TextBox_DragDrop2", Rom("huge.sfc", "TOO BIG", &H400000))
+        ' The ↑ beside the next slot gives slot 1 back for another file; one too big for the 8 blocks empties it.
+        Dialogs.Find(Of Button)(form, "Button_クリア2").PerformClick()
+        Assert.False(Dialogs.Find(Of TextBox)(form, "TextBox_index2").Enabled)
+        Drop(form, "TextBox_DragDrop1", Rom("huge.sfc", "TOO BIG", &H400000))
         Assert.Contains("Fブロックの合計が8ブロック以上は書込みできません。", String.Join("", dialogs.Texts))
-        Assert.Equal("", Text(form, "TextBox_index2"))
+        Assert.Equal({"", "----------------", "1/8"}, {Text(form, "TextBox_index1"), Text(form, "Label_TITLE1"), Text(form, "Label_ROMTOTAL")})
+        File.WriteAllBytes(Path.Combine(dir, "plain.sfc"), New Byte(&H7FFFF) {})
+        Drop(form, "TextBox_DragDrop1", Path.Combine(dir, "plain.sfc"))
+        Assert.Contains("SMCファイルではありません。", String.Join("", dialogs.Texts))
     End Sub
 
     <Fact>
