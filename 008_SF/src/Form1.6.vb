@@ -1015,4 +1015,103 @@ Partial Public Class Form1
         スーファミターボ読書.Show()
     End Sub
 
+    ''' <summary>The whole cassette, both chips ($C00000, $E00000) then their hidden sectors, into one file.</summary>
+    Private Sub バックアップToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バックアップToolStripMenuItem.Click
+        IO基本設定()
+        If デバイス読込(&HC00000) = False OrElse デバイス読込(&HE00000) = False Then Exit Sub
+        ROM_SRAM読込(0, &HC00000, &H400000, 9)
+        Dim BACKUP(&H4001FF) As Byte
+        Array.Copy(データ１, BACKUP, &H400000)
+        隠しセクター読込(&HC00000)
+        Array.Copy(データ１, 0, BACKUP, &H400000, 256)
+        隠しセクター読込(&HE00000)
+        Array.Copy(データ１, 0, BACKUP, &H400100, 256)
+        ファイル保存(BACKUP, "SFMEMORY", "バックアップファイル|*.bin")
+    End Sub
+
+    ''' <summary>Writes a バックアップ file back: both chips and both hidden sectors, through フラッシュ書込み.</summary>
+    Private Sub SFメモリ復元ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SFメモリ復元ToolStripMenuItem.Click
+        書き込むファイル("バックアップファイル|*.bin")
+        If ファイルデータ = False Then Exit Sub
+        Dim FLASH(&H3FFFFF) As Byte, SEC_C0(255) As Byte, SEC_E0(255) As Byte
+        Array.Copy(WriteData, FLASH, &H400000)
+        Array.Copy(WriteData, &H400000, SEC_C0, 0, 256)
+        Array.Copy(WriteData, &H400100, SEC_E0, 0, 256)
+        フラッシュ書込み(FLASH, SEC_C0, SEC_E0, True)
+    End Sub
+
+    Private Sub メニュー吸い出しToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles メニュー吸い出しToolStripMenuItem.Click
+        IO基本設定()
+        If デバイス読込(&HC00000) = False Then Exit Sub
+        ROM_SRAM読込(0, &HC00000, &H80000, 9)
+        ファイル保存(データ１, "MENU PROGRAM", "smcファイル|*.smc;*.sfc")
+    End Sub
+
+    ''' <summary>A satellite-broadcast cassette's save is read and written by セーブ読書, which knows its header.</summary>
+    Private Sub ツクール読込書込ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ツクール読込書込ToolStripMenuItem.Click
+        セーブ読書.Show()
+    End Sub
+
+    ' デバッグ: each chip item's text names its bank, e.g. "チップ2($E00000)".
+    Private Sub デバイス読込_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles チップ1C00000ToolStripMenuItem2.Click, チップ2E00000ToolStripMenuItem2.Click
+        IO基本設定()
+        If デバイス読込(CInt("&H" & Mid(sender.Text, 7, 6))) Then ダンプ表示2(0, 16)
+    End Sub
+
+    Private Sub ブートセクター読込_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles チップ1C00000ToolStripMenuItem3.Click, チップ2E00000ToolStripMenuItem3.Click
+        隠しセクター読込(CInt("&H" & Mid(sender.Text, 7, 6)))
+        ダンプ表示2(0, 256)
+    End Sub
+
+    Private Sub ブートセクター書込_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles チップ1C00000ToolStripMenuItem4.Click, チップ2E00000ToolStripMenuItem4.Click
+        書き込むファイル("binファイル|*.bin")
+        If ファイルデータ Then 隠しセクター書込(WriteData, CInt("&H" & Mid(sender.Text, 7, 6)))
+    End Sub
+
+    Private Sub チップ書込_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles チップ1C00000ToolStripMenuItem5.Click, チップ2E00000ToolStripMenuItem5.Click
+        書き込むファイル("smcファイル|*.smc;*.sfc;*.bin")
+        If ファイルデータ Then SFM書込(WriteData, CInt("&H" & Mid(sender.Text, 7, 6)))
+    End Sub
+
+    Private Sub セクター解除_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles チップ1C00000ToolStripMenuItem.Click, チップ2E00000ToolStripMenuItem.Click
+        セクター解除プロテクト(CInt("&H" & Mid(sender.Text, 7, 6)))
+    End Sub
+
+    Private Sub INDEXバンク設定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles INDEXバンク設定ToolStripMenuItem.Click
+        バンク設定.Show()
+    End Sub
+
+    Private Sub IO24002407読込ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IO24002407読込ToolStripMenuItem1.Click
+        ステータス_2400()
+    End Sub
+
+    ''' <summary>The mapper's setup, after which the flash reads linearly from $C00000.</summary>
+    Private Sub リニアモード設定ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles リニアモード設定ToolStripMenuItem1.Click
+        IO基本設定()
+    End Sub
+
+    ''' <summary>The image, menu and boot sectors that the last SFメモリ書換 built.</summary>
+    Private Sub メニューセクター保存ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles メニューセクター保存ToolStripMenuItem.Click
+        ファイル保存(SFM_FILE_CONB, "SFM_MENU", "binファイル|*.bin")
+        ファイル保存(Hidden_Sector_C0, "SECTOR_C00000", "binファイル|*.bin")
+        ファイル保存(Hidden_Sector_E0, "SECTOR_E00000", "binファイル|*.bin")
+    End Sub
+
+    Private Sub ROM情報読込ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ROM情報読込ToolStripMenuItem1.Click
+        IO基本設定()
+        ROM_SRAM読込(0, &HC00000, &H10000, 9)
+        ダンプ表示2(&H7FC0, &H40)
+        ダンプ表示2(&HFFC0, &H40)
+    End Sub
+
+    Private Sub ROM読込ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ROM読込ToolStripMenuItem1.Click
+        IO基本設定()
+        ROM_SRAM読込(0, &HC00000, &H400000, 9)
+        ダンプ表示2(0, &H100)
+    End Sub
+
+    Private Sub データ保存ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles データ保存ToolStripMenuItem1.Click
+        ファイル保存(データ１, "DATA", "binファイル|*.bin")
+    End Sub
+
 End Class

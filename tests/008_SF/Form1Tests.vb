@@ -131,7 +131,12 @@ Public Class Form1Tests
         Dim save = SaveRoundTrip(form, saves, "Button_書込", "Button2_読込", &H800)
         Assert.Equal({form.CRC計算(save, 0, &H7FF), form.CRC計算(save, 0, &H7FF)}, {Text(saves, "Label_W_CRC"), Text(saves, "Label_R_CRC")})
         saves.Close()
+        Dim menu = Path.Combine(dir, "menu.bin")
+        dialogs.Answers.Enqueue(menu) : dialogs.Answers.Enqueue(Path.Combine(dir, "c0.bin")) : dialogs.Answers.Enqueue(Path.Combine(dir, "e0.bin"))
+        Item(form, "メニューセクター保存ToolStripMenuItem").PerformClick()
         Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ切断").PerformClick()
+        Assert.Equal(File.ReadAllBytes(menu), Chips("chip_c00000.bin").Take(&H100000).ToArray())
+        Assert.Equal(File.ReadAllBytes(Path.Combine(dir, "c0.bin")), Chips("hidden_c00000.bin"))
         Assert.Equal(&H80000 + &H7FC0, Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(cassette, "chip_c00000.bin"))).IndexOf("TEST GAME", &H80000))
     End Sub
 
@@ -170,6 +175,90 @@ Public Class Form1Tests
         Finally
             Environment.SetEnvironmentVariable("SFMEMORY_TURBO", Nothing)
         End Try
+    End Sub
+
+    Private Shared Function Item(form As Form, name As String) As ToolStripMenuItem
+        Return Dialogs.Member(Of ToolStripMenuItem)(form, name)
+    End Function
+
+    Private Function Chips(ParamArray names() As String) As Byte()
+        Return names.SelectMany(Function(n) File.ReadAllBytes(Path.Combine(cassette, n))).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub BacksUpDumpsTheMenuAndRestoresABlankCassette()
+        Dim flash(&H3FFFFF) As Byte, sectors(&H1FF) As Byte
+        For i = 0 To flash.Length - 1 Step 331 : flash(i) = CByte(i Mod 253) : Next
+        For i = 0 To sectors.Length - 1 : sectors(i) = CByte((i * 3) Mod 256) : Next
+        Directory.CreateDirectory(cassette)
+        File.WriteAllBytes(Path.Combine(cassette, "chip_c00000.bin"), flash.Take(&H200000).ToArray())
+        File.WriteAllBytes(Path.Combine(cassette, "chip_e00000.bin"), flash.Skip(&H200000).ToArray())
+        File.WriteAllBytes(Path.Combine(cassette, "hidden_c00000.bin"), sectors.Take(256).ToArray())
+        File.WriteAllBytes(Path.Combine(cassette, "hidden_e00000.bin"), sectors.Skip(256).ToArray())
+        Dim form = Start(), backup = Path.Combine(dir, "backup.bin"), menu = Path.Combine(dir, "menu.sfc")
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ接続").PerformClick()
+        dialogs.Answers.Enqueue(backup)
+        Item(form, "バックアップToolStripMenuItem").PerformClick()
+        Assert.Equal(flash.Concat(sectors).ToArray(), File.ReadAllBytes(backup))
+        dialogs.Answers.Enqueue(menu)
+        Item(form, "メニュー吸い出しToolStripMenuItem").PerformClick()
+        Assert.Equal(flash.Take(&H80000).ToArray(), File.ReadAllBytes(menu))
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ切断").PerformClick()
+        For Each f In Directory.GetFiles(cassette) : File.Delete(f) : Next
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ接続").PerformClick()
+        dialogs.Answers.Enqueue(backup)
+        Item(form, "SFメモリ復元ToolStripMenuItem").PerformClick()
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ切断").PerformClick()
+        Assert.Equal(File.ReadAllBytes(backup), Chips("chip_c00000.bin", "chip_e00000.bin", "hidden_c00000.bin", "hidden_e00000.bin"))
+    End Sub
+
+    <Fact>
+    Public Sub ReadsAndWritesASatelliteCassettesSave()
+        Dim chip(&H1FFFFF) As Byte
+        Encoding.ASCII.GetBytes("SATELLITE GAME  ").CopyTo(chip, &H7FC0)
+        chip(&H7FD8) = &H20 : chip(&H7FDA) = &H33
+        Directory.CreateDirectory(cassette)
+        File.WriteAllBytes(Path.Combine(cassette, "chip_c00000.bin"), chip)
+        File.WriteAllBytes(Path.Combine(cassette, "hidden_c00000.bin"), New Byte(255) {})
+        Dim form = Start()
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ接続").PerformClick()
+        Item(form, "ツクール読込書込ToolStripMenuItem").PerformClick()
+        Dim saves = Application.OpenForms.OfType(Of SFメモリカセット書換.セーブ読書).Single()
+        Dialogs.Find(Of Button)(saves, "Button_ROM読込").PerformClick()
+        Assert.Equal("SATELLITE GAME  ", Dialogs.Find(Of ListView)(saves, "ListView_SFM_MENU").Items(0).SubItems(1).Text)
+        SaveRoundTrip(form, saves, "Button_書込", "Button2_読込", &H800)
+    End Sub
+
+    <Fact>
+    Public Sub DebugItemsReadAndWriteTheChipThatTheyName()
+        Dim form = Start(), sector = Path.Combine(dir, "sector.bin"), image = Path.Combine(dir, "image.bin"), data = Path.Combine(dir, "data.bin")
+        File.WriteAllBytes(sector, Enumerable.Range(0, 256).Select(Function(i) CByte(255 - i)).ToArray())
+        File.WriteAllBytes(image, Enumerable.Range(0, &H8000).Select(Function(i) CByte(i Mod 199)).ToArray())
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ接続").PerformClick()
+        For Each chip In {"1C00000", "2E00000"}
+            Item(form, "チップ" & chip & "ToolStripMenuItem2").PerformClick()
+            Assert.StartsWith("000000 C2 00 F3", Log(form).Last())
+            dialogs.Answers.Enqueue(sector) : Item(form, "チップ" & chip & "ToolStripMenuItem4").PerformClick()
+            dialogs.Answers.Enqueue(image) : Item(form, "チップ" & chip & "ToolStripMenuItem5").PerformClick()
+            Item(form, "チップ" & chip & "ToolStripMenuItem3").PerformClick()
+            Assert.StartsWith("0000F0 0F 0E", Log(form).Last())
+        Next
+        Item(form, "チップ2E00000ToolStripMenuItem").PerformClick()
+        Assert.Contains("E00000 セクター解除　開始", Log(form))
+        Item(form, "IO24002407読込ToolStripMenuItem1").PerformClick()
+        Assert.Contains("ADDR 00 01 02 03 04 05 06 07", Log(form))
+        Item(form, "INDEXバンク設定ToolStripMenuItem").PerformClick()
+        Dialogs.Find(Of Button)(Application.OpenForms.OfType(Of SFメモリカセット書換.バンク設定).Single(), "Button_設定").PerformClick()
+        Item(form, "リニアモード設定ToolStripMenuItem1").PerformClick()
+        Item(form, "ROM情報読込ToolStripMenuItem1").PerformClick()
+        Assert.StartsWith("00FFF0 ", Log(form).Last())
+        Item(form, "ROM読込ToolStripMenuItem1").PerformClick()
+        dialogs.Answers.Enqueue(data) : Item(form, "データ保存ToolStripMenuItem1").PerformClick()
+        Dialogs.Find(Of Button)(form, "カメレオンＵＳＢ切断").PerformClick()
+        Assert.Equal(Chips("chip_c00000.bin", "chip_e00000.bin"), File.ReadAllBytes(data))
+        Assert.Equal({File.ReadAllBytes(image), File.ReadAllBytes(image)}, {File.ReadAllBytes(data).Take(&H8000).ToArray(), File.ReadAllBytes(data).Skip(&H200000).Take(&H8000).ToArray()})
+        Assert.Equal(Chips("hidden_c00000.bin"), File.ReadAllBytes(sector))
+        Assert.Equal(Chips("hidden_e00000.bin"), File.ReadAllBytes(sector))
     End Sub
 
     <Fact>
