@@ -259,8 +259,8 @@ Partial Public Class Form1
                             Exit Sub
                         End If
 
-                        ' The HiROM header is read at &HFFD5..&HFFF4, so the image must be at
-                        ' least &HFFD5 bytes long.
+                        ' The HiROM header is read at &HFFC0..&HFFD8, so the image must be at
+                        ' least &HFFD9 bytes long.
                         Label_TITLE(INDEX).Text = SNES_ROM_TITLE(ROM_FILE, &HFFC0, 20, INDEX)
                         Label_MODE(INDEX).Text = SNES_ROM_MODE(ROM_FILE, &HFFD5, INDEX)
                         Label_ROMSIZE(INDEX).Text = SNES_ROM_SIZE2(ROM_FILE.Length, INDEX)
