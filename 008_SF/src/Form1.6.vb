@@ -873,11 +873,15 @@ Partial Public Class Form1
     End Sub
 
 
+    ''' <summary>One bus write as the board's byte code: data at addr, between the control port values cnt1 and cnt2.</summary>
+    Private Function バス書込コード(ByVal addr As Integer, ByVal data As Integer, ByVal cnt1 As Integer, ByVal cnt2 As Integer) As Byte()
+        Return New Byte() {&H31, CByte(addr And &HFF), &H32, CByte((addr >> 8) And &HFF), &H34, CByte((addr >> 16) And &HFF), _
+                           &H87, &H33, CByte(cnt1), &H30, CByte(data And &HFF), &H33, CByte(cnt2)}
+    End Function
+
     ''' <summary>One bus write: data at addr, between the control port values cnt1 and cnt2.</summary>
     Public Sub One_Command(ByVal addr As Integer, ByVal data As Integer, ByVal cnt1 As Integer, ByVal cnt2 As Integer)
-        Dim CMD() As Byte = {&H31, CByte(addr And &HFF), &H32, CByte((addr >> 8) And &HFF), &H34, CByte((addr >> 16) And &HFF), _
-                             &H87, &H33, CByte(cnt1), &H30, CByte(data And &HFF), &H33, CByte(cnt2)}
-        Call カメレオンコマンド書込(CMD, CMD.Length)
+        Call カメレオンコマンド書込(バス書込コード(addr, data, cnt1, cnt2), 13)
     End Sub
 
     ''' <summary>The flash unlock cycle, then the command: &amp;HAA at +&amp;HAAAA, &amp;H55 at +&amp;H5554, cmd at +&amp;HAAAA.</summary>
@@ -892,10 +896,7 @@ Partial Public Class Form1
         Dim count As Integer = Math.Min(128, W_DATA.Length - offset)
         Dim CMD(count * 13 - 1) As Byte
         For i As Integer = 0 To count - 1
-            Dim addr As Integer = BANK_ADDR + offset + i
-            Dim one() As Byte = {&H31, CByte(addr And &HFF), &H32, CByte((addr >> 8) And &HFF), &H34, CByte((addr >> 16) And &HFF), _
-                                 &H87, &H33, 15, &H30, W_DATA(offset + i), &H33, 7}
-            Array.Copy(one, 0, CMD, i * 13, 13)
+            Array.Copy(バス書込コード(BANK_ADDR + offset + i, W_DATA(offset + i), 15, 7), 0, CMD, i * 13, 13)
         Next
         Call カメレオンコマンド書込(CMD, CMD.Length)
     End Sub
@@ -1052,29 +1053,33 @@ Partial Public Class Form1
         セーブ読書.Show()
     End Sub
 
-    ' デバッグ: each chip item's text names its bank, e.g. "チップ2($E00000)".
+    ''' <summary>The bank that a デバッグ chip item names in its text, e.g. "チップ2($E00000)".</summary>
+    Private Function チップ番地(ByVal item As Object) As Integer
+        Return CInt("&H" & Mid(item.Text, 7, 6))
+    End Function
+
     Private Sub デバイス読込_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles チップ1C00000ToolStripMenuItem2.Click, チップ2E00000ToolStripMenuItem2.Click
         IO基本設定()
-        If デバイス読込(CInt("&H" & Mid(sender.Text, 7, 6))) Then ダンプ表示2(0, 16)
+        If デバイス読込(チップ番地(sender)) Then ダンプ表示2(0, 16)
     End Sub
 
     Private Sub ブートセクター読込_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles チップ1C00000ToolStripMenuItem3.Click, チップ2E00000ToolStripMenuItem3.Click
-        隠しセクター読込(CInt("&H" & Mid(sender.Text, 7, 6)))
+        隠しセクター読込(チップ番地(sender))
         ダンプ表示2(0, 256)
     End Sub
 
     Private Sub ブートセクター書込_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles チップ1C00000ToolStripMenuItem4.Click, チップ2E00000ToolStripMenuItem4.Click
         書き込むファイル("binファイル|*.bin")
-        If ファイルデータ Then 隠しセクター書込(WriteData, CInt("&H" & Mid(sender.Text, 7, 6)))
+        If ファイルデータ Then 隠しセクター書込(WriteData, チップ番地(sender))
     End Sub
 
     Private Sub チップ書込_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles チップ1C00000ToolStripMenuItem5.Click, チップ2E00000ToolStripMenuItem5.Click
         書き込むファイル("smcファイル|*.smc;*.sfc;*.bin")
-        If ファイルデータ Then SFM書込(WriteData, CInt("&H" & Mid(sender.Text, 7, 6)))
+        If ファイルデータ Then SFM書込(WriteData, チップ番地(sender))
     End Sub
 
     Private Sub セクター解除_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles チップ1C00000ToolStripMenuItem.Click, チップ2E00000ToolStripMenuItem.Click
-        セクター解除プロテクト(CInt("&H" & Mid(sender.Text, 7, 6)))
+        セクター解除プロテクト(チップ番地(sender))
     End Sub
 
     Private Sub INDEXバンク設定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles INDEXバンク設定ToolStripMenuItem.Click
