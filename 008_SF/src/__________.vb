@@ -102,7 +102,7 @@ Public Class スーファミターボ読書
         Index = ListView1.SelectedItems(0).Index
         SAV_TITLE = ListView1.Items(Index).SubItems(1).Text
 
-        If (SUFAMI_TURBO(Index, 1) = 255) Then
+        If (SUFAMI_TURBO(Index, 1) = 255) Or (SUFAMI_TURBO(Index, 1) = 0) Then
             MsgBox("セーブがありません。(SRAM=0)", MsgBoxStyle.Exclamation, "セーブエラー")
             Exit Sub
         End If
@@ -177,7 +177,7 @@ Public Class スーファミターボ読書
 
         Dim Index As Integer = ListView1.SelectedItems(0).Index
 
-        If (SUFAMI_TURBO(Index, 1) = 255) Then
+        If (SUFAMI_TURBO(Index, 1) = 255) Or (SUFAMI_TURBO(Index, 1) = 0) Then
             MsgBox("セーブがありません。(SRAM=0)", MsgBoxStyle.Exclamation, "セーブエラー")
             Exit Sub
         End If

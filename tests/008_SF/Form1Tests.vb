@@ -154,12 +154,14 @@ Public Class Form1Tests
         Return save
     End Function
 
-    <Fact>
-    Public Sub ReadsAndWritesATurboCassettesSave()
+    ''' <summary>Opens スーファミターボ読書 on an adapter whose side A (bank $20) and, if given, side B (bank $40) hold cassettes with these save-RAM bytes.</summary>
+    Private Sub OnTurbo(test As Action(Of Form1, Form), sideA As Integer, Optional sideB As Integer = -1)
         Dim bus(&H3FFFFF) As Byte
         Encoding.ASCII.GetBytes("ADD-ON BASE CASSETE  ").CopyTo(bus, &H7FC0)
-        Encoding.ASCII.GetBytes("BANDAI SFC-ADX  POYO POYO     ").CopyTo(bus, &H20 * &H8000)
-        bus(&H20 * &H8000 + &H36) = 1 : bus(&H20 * &H8000 + &H37) = 2
+        For Each side In {(&H20, sideA), (&H40, sideB)}.Where(Function(s) s.Item2 >= 0)
+            Encoding.ASCII.GetBytes("BANDAI SFC-ADX  POYO POYO     ").CopyTo(bus, side.Item1 * &H8000)
+            bus(side.Item1 * &H8000 + &H36) = 1 : bus(side.Item1 * &H8000 + &H37) = CByte(side.Item2)
+        Next
         Directory.CreateDirectory(cassette)
         File.WriteAllBytes(Path.Combine(cassette, "turbo.bin"), bus)
         Environment.SetEnvironmentVariable("SFMEMORY_TURBO", "1")
@@ -169,12 +171,31 @@ Public Class Form1Tests
             Dialogs.Member(Of ToolStripMenuItem)(form, "スーファミToolStripMenuItem").PerformClick()
             Dim turbo = Application.OpenForms.OfType(Of SFメモリカセット書換.スーファミターボ読書).Single()
             Dialogs.Find(Of Button)(turbo, "Button_情報取得").PerformClick()
-            Dim rows = Dialogs.Find(Of ListView)(turbo, "ListView1").Items.Cast(Of ListViewItem).Select(Function(r) r.SubItems(1).Text.TrimEnd()).ToArray()
-            Assert.Equal({"POYO POYO", "(カセットなし)"}, rows)
-            SaveRoundTrip(form, turbo, "Button_書込", "Button_読込", &H1000)
+            test(form, turbo)
         Finally
             Environment.SetEnvironmentVariable("SFMEMORY_TURBO", Nothing)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReadsAndWritesATurboCassettesSave()
+        OnTurbo(Sub(form, turbo)
+                    Dim rows = Dialogs.Find(Of ListView)(turbo, "ListView1").Items.Cast(Of ListViewItem).Select(Function(r) r.SubItems(1).Text.TrimEnd()).ToArray()
+                    Assert.Equal({"POYO POYO", "(カセットなし)"}, rows)
+                    SaveRoundTrip(form, turbo, "Button_書込", "Button_読込", &H1000)
+                End Sub, 2)
+    End Sub
+
+    <Fact>
+    Public Sub RefusesATurboSideWithoutSaveRam()
+        OnTurbo(Sub(form, turbo)
+                    Dialogs.Find(Of ListView)(turbo, "ListView1").Items(1).Selected = True
+                    Dialogs.Find(Of Button)(turbo, "Button_読込").PerformClick()
+                    dialogs.Answers.Enqueue(DialogResult.Yes)
+                    Dialogs.Find(Of Button)(turbo, "Button_書込").PerformClick()
+                    Assert.Equal({"セーブがありません。(SRAM=0)", "書込を開始しますか？", "セーブがありません。(SRAM=0)"}, dialogs.Texts)
+                    Assert.True(turbo.Visible)
+                End Sub, 2, 0)
     End Sub
 
     Private Shared Function Item(form As Form, name As String) As ToolStripMenuItem
