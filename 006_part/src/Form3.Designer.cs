@@ -1506,6 +1506,8 @@ namespace ＮＳＦ曲番変更とプレイ時間設定
 		{
 			if ((Module1.マウス下 == 1)) {
 				Module1.ドラッグ送信 = 1;
+				Point drop = ListView1.PointToClient(new Point(e.X, e.Y));
+				ListView1_MouseUp(ListView1, new MouseEventArgs(MouseButtons.Left, 1, drop.X, drop.Y, 0));
 			}
 		}
 		private void ListView1_DragEnter(object sender, DragEventArgs e)
@@ -1543,7 +1545,7 @@ namespace ＮＳＦ曲番変更とプレイ時間設定
 				hensu1int = lvi.Index;
 			}
 			string[] SPLIT_DAT = Interaction.InputBox("新曲番「" + Conversions.ToString(hensu1int + 1) + "」に対するNSFの元(オリジナル)曲番とプレイ時間(分:秒)をカンマで区切って入力して下さい", "オリジナル曲番設定", hensu1 + "," + hensu2).Split(',');
-			if (SPLIT_DAT.Length == 0) {
+			if (SPLIT_DAT.Length == 1 && SPLIT_DAT[0] == "") {
 				return;
 			}
 			if (SPLIT_DAT.Length > 2)

@@ -140,6 +140,9 @@ public class FormTests
 			dialogs.Answers.Enqueue("4,0:07");
 			Call(form, "ListView1_MouseClick", rows, new MouseEventArgs(MouseButtons.Left, 1, 20, 20, 0));
 			Assert.Equal(new[] { "4", "0:07" }, new[] { rows.Items[1].SubItems[1].Text, rows.Items[1].SubItems[2].Text });
+			dialogs.Answers.Enqueue(DialogResult.Cancel);
+			Call(form, "ListView1_MouseClick", rows, new MouseEventArgs(MouseButtons.Left, 1, 20, 20, 0));
+			Assert.Equal(new[] { "4", "0:07" }, new[] { rows.Items[1].SubItems[1].Text, rows.Items[1].SubItems[2].Text });
 
 			Dialogs.Find<TextBox>(form, "曲順設定入力").Text = "2, 3";
 			Call(form, "一括設定ボタン_KeyDown", null, new KeyEventArgs(Keys.Return));
@@ -163,11 +166,15 @@ public class FormTests
 		using (var form = Start(MakeNsf())) {
 			var rows = Rows(form);
 			for (int i = 0; i < 3; i++) rows.Items[i].SubItems[1].Text = (i + 1).ToString();
-			var module = typeof(Form3).Assembly.GetType("ＮＳＦ曲番変更とプレイ時間設定.Module1");
-			module.GetField("ドラッグ送信").SetValue(null, 1);
-			module.GetField("ドラッグ送信番号").SetValue(null, 0);
-			var target = rows.Items[2].Bounds;
-			Call(form, "ListView1_MouseUp", rows, new MouseEventArgs(MouseButtons.Left, 1, target.X + 30, target.Y + 2, 0));
+			Call(form, "ListView1_MouseDown", rows, new MouseEventArgs(MouseButtons.Left, 1, 30, rows.Items[0].Bounds.Y + 2, 0));
+			// The button's release, queued first, ends Mono's drag loop; the drop on row 3 follows.
+			var xplat = typeof(Control).Assembly.GetType("System.Windows.Forms.XplatUI");
+			var msg = xplat.Assembly.GetType("System.Windows.Forms.Msg");
+			xplat.GetMethod("PostMessage", BindingFlags.Static | BindingFlags.NonPublic, null, new[] { typeof(IntPtr), msg, typeof(IntPtr), typeof(IntPtr) }, null)
+				.Invoke(null, new[] { rows.Handle, Enum.ToObject(msg, 0x202), IntPtr.Zero, IntPtr.Zero });
+			Call(form, "ListView1_ItemDrag", rows, new ItemDragEventArgs(MouseButtons.Left, rows.Items[0]));
+			var drop = rows.PointToScreen(new System.Drawing.Point(30, rows.Items[2].Bounds.Y + 2));
+			Call(form, "ListView1_DragDrop", rows, new DragEventArgs(null, 0, drop.X, drop.Y, DragDropEffects.Copy, DragDropEffects.Copy));
 			Assert.Equal(new[] { "2", "1", "3" }, rows.Items.Cast<ListViewItem>().Take(3).Select(r => r.SubItems[1].Text));
 		}
 	}
