@@ -28,7 +28,7 @@ Module Module1
     Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
     Public Declare Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
     Public Declare Function SetForegroundWindow Lib "user32" (ByVal hWnd As Integer) As Integer
-    Public Declare Function IsWindow Lib "user32" (ByVal hWnd As Integer) As Integer
+    Public Declare Function IsWindow Lib "user32" (ByVal hWnd As Integer) As Boolean
 
 
     Public リストＮＯ As Integer

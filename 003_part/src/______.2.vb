@@ -156,14 +156,14 @@ Public Class 重複チェック
                 '違うファイルバイトサイズになった場合の処理
                 m = 0
 
-                ' The CRC of every file in the finished run is taken once, before any pairs are
-                ' compared.
-                If CRCチェック = 0 Then
-                    For ix1 = 0 To ctr - 1
-                        CRC(ix1) = 汎用_ＣＲＣ取得(ListView3.Items(Idx(ix1)).SubItems(1).Text)
-                    Next
-                End If
+            End If
 
+            ' The CRC of every file in the finished run is taken once, before any pairs are
+            ' compared.
+            If CRCチェック = 0 Then
+                For ix1 = 0 To ctr - 1
+                    CRC(ix1) = 汎用_ＣＲＣ取得(ListView3.Items(Idx(ix1)).SubItems(1).Text)
+                Next
             End If
 
 ' Each pass takes the first unflagged entry i of the run and compares it with every later

@@ -84,6 +84,28 @@ Public Class メインメニューTests
     End Sub
 
     <Fact>
+    Public Sub AGameLaunchedFromTheSearchGoesToTheParent()
+        Dim game = Path.Combine(dir, "ゲーム.nes")
+        File.WriteAllText(game, "")
+        Using dialogs As New Dialogs, parent As New Parent
+            parent.Show()
+            Using form = Start(CInt(parent.Handle).ToString("X8"))
+                File.WriteAllText(Path.Combine(data, "ライブラリ管理_ゲームＲＯＭ_ディフォルト.txt"), game & vbTab & "NES" & vbTab & "t" & vbTab & "d" & vbTab & "0" & vbTab & "0" & vbCrLf, Text.Encoding.GetEncoding(932))
+                Dialogs.Find(Of Button)(form, "ライブラリ検索ボタン").PerformClick()
+                Dim finder = Application.OpenForms.OfType(Of ライブラリ管理.ライブラリ検索).Single()
+                Dialogs.Find(Of Button)(finder, "ライブラリ読込ボタン").PerformClick()
+                Dialogs.Find(Of ListView)(finder, "ListView2").Items(0).Selected = True
+                Dialogs.Raise(finder, "ListView2_DoubleClick", Dialogs.Find(Of ListView)(finder, "ListView2"), EventArgs.Empty)
+                Pump(Function() parent.Received.Count > 1 AndAlso parent.Received.Last().LParam = IntPtr.Zero)
+                ' WM_COMMAND 8888 carries the path's Shift-JIS bytes one by one, then a 0.
+                Dim bytes = parent.Received.Where(Function(m) CInt(m.WParam) = 8888).Select(Function(m) CByte(m.LParam)).ToArray()
+                Assert.Equal(game & Chr(0), Text.Encoding.GetEncoding(932).GetString(bytes))
+                finder.Close()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RegistersRenamesAndDeletesLibraries()
         File.WriteAllText(Path.Combine(dir, "x"), "")
         Using dialogs As New Dialogs, form = Start()

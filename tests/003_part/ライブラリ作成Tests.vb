@@ -267,9 +267,9 @@ Public Class ライブラリ作成Tests
 
     <Fact>
     Public Sub DuplicatesAreGroupedAndTheCheckedOnesDeleted()
+        ' Three different files of one size, then the two same files of the largest size.
+        For Each name In {"a", "b", "c"} : File.WriteAllText(Path.Combine(dir, name & ".GB"), name) : Next
         GbFiles("one.GB", "two.GB")
-        File.WriteAllText(Path.Combine(dir, "odd.GB"), "other")
-        File.WriteAllBytes(Path.Combine(dir, "big.GB"), GbRom().Concat(GbRom()).ToArray())
         Using dialogs As New Dialogs
             Dim make = Search(dialogs, "ゲームＲＯＭ", "GB")
             Dialogs.Find(Of Button)(make, "重複ファイルチェックボタン").PerformClick()
