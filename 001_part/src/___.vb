@@ -73,7 +73,10 @@ Public Class メイン
 
         ライブラリ = Split(登録リスト, vbTab)     ' 指定された区切り記号を使って、文字列の配列に区切ります
         ライブラリリスト数 = 0
+        ' Removing the selected node selects another; that is no choice of the user's.
+        RemoveHandler TreeView1.AfterSelect, AddressOf TreeView1_AfterSelect
         TreeView1.Nodes.Clear()
+        AddHandler TreeView1.AfterSelect, AddressOf TreeView1_AfterSelect
 
         ' Each library takes four tab-separated fields: a name and three integers. With 8 fields,
         ' i is 0 and 4. A trailing incomplete group is skipped, and a non-numeric field makes CInt

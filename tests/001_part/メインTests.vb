@@ -215,6 +215,25 @@ Public Class メインTests
     End Sub
 
     <Fact>
+    Public Sub TheChosenLibraryStaysWhenALaunchRewritesTheIni()
+        Using form = Start()
+            Dim tree = Dialogs.Find(Of TreeView)(form, "TreeView1")
+            Dim first = tree.Nodes(0)
+            tree.SelectedNode = first
+            ClickRow(form, 0)
+            ' The launch writes the INI; the watcher reloads the libraries as new nodes.
+            For i = 1 To 50
+                Application.DoEvents()
+                If tree.Nodes(0) IsNot first Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.NotSame(first, tree.Nodes(0))
+            Assert.Equal("ゲームＲＯＭ", Dialogs.Find(Of Label)(form, "ライブラリ名表示").Text)
+            Assert.Equal({"game.nes", "game.zip", "note.txt"}, Rows(form).Items.Cast(Of ListViewItem).Select(Function(r) Path.GetFileName(r.SubItems(1).Text)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ClosingSavesTheLibraryHistoryAndFavourites()
         Using form = Start()
             Dim tree = Dialogs.Find(Of TreeView)(form, "TreeView1")
