@@ -33,7 +33,7 @@ static void put32(FILE *f, unsigned v) { fputc(v, f); fputc(v >> 8, f); fputc(v 
 int main(int argc, char **argv)
 {
     static const int rates[] = { 64, 80, 96, 112, 128, 160, 192, 224, 256, 320 };
-    static const int bitrates[] = { 8, 16, 24, 32, 40, 48, 56, 64, 80, 96, 112, 128, 160, 192, 224, 256, 320 };
+    static const int bitrates[] = { 32, 40, 48, 56, 64, 80, 96, 112, 128, 160, 192, 224, 256, 320 };
     char param[PATH_MAX * 2] = "", nsf[PATH_MAX], folder[PATH_MAX], out[PATH_MAX * 2];
     for (int i = 1; i < argc; i++) {
         if (i > 1) strcat(param, " ");
@@ -86,8 +86,8 @@ int main(int argc, char **argv)
         lame_set_num_channels(lame, 2);
         if (ini("mp3_out_vbr_sw", "0", 10)) {
             lame_set_VBR(lame, vbr_default);
-            lame_set_VBR_min_bitrate_kbps(lame, bitrates[ini("mp3_out_min_rate", "8", 10) % 17]);
-            lame_set_VBR_max_bitrate_kbps(lame, bitrates[ini("mp3_out_max_rate", "13", 10) % 17]);
+            lame_set_VBR_min_bitrate_kbps(lame, bitrates[ini("mp3_out_min_rate", "8", 10) % 14]);
+            lame_set_VBR_max_bitrate_kbps(lame, bitrates[ini("mp3_out_max_rate", "13", 10) % 14]);
             lame_set_VBR_q(lame, (int)ini("mp3_out_quality", "4", 10) % 10);
         } else {
             lame_set_brate(lame, rates[ini("mp3_out_rate", "9", 10) % 10]);

@@ -760,9 +760,9 @@ Public Class Form1
         ' stays empty and the existence check below stops the launch.
         For Each listViewItem2 In ListView1.SelectedItems
             If NESと同じフォルダーに書く.Checked Then
-                対象ファイル名 = Trim(listViewItem2.SubItems(1).Text) + "\" + Trim(listViewItem2.SubItems(2).Text) + ".fds"
+                対象ファイル名 = IO.Path.Combine(Trim(listViewItem2.SubItems(1).Text), Trim(listViewItem2.SubItems(2).Text) + ".fds")
             Else
-                対象ファイル名 = 出力フォルダー名.Text + "\" + Trim(listViewItem2.SubItems(2).Text) + ".fds"
+                対象ファイル名 = IO.Path.Combine(出力フォルダー名.Text, Trim(listViewItem2.SubItems(2).Text) + ".fds")
             End If
         Next
 

@@ -626,6 +626,7 @@ Private Structure TOKEN_PRIVILEGES
             End If
         Next
         件数表示.Text = Format(ListView1.Items.Count, "###,##0")
+        選択ファイル数取得()
         MsgBox("リスト表示を外した件数 : " & CStr(flag))
 
 
@@ -649,6 +650,7 @@ Private Structure TOKEN_PRIVILEGES
             End If
         Next
         件数表示.Text = Format(ListView1.Items.Count, "###,##0")
+        選択ファイル数取得()
         MsgBox("リスト表示を外した件数 : " & CStr(flag))
 
     End Sub

@@ -87,6 +87,8 @@ Public Class Form1Tests
             Dialogs.Find(Of Button)(form, "チェック分以外は外すボタン").PerformClick()
             Assert.Empty(rows.Items)
             Assert.Equal({"クリップボードへの書込みが完了しました。　2件", "リスト表示を外した件数 : 1", "リスト表示を外した件数 : 1"}, dialogs.Texts)
+            Dialogs.Find(Of Button)(form, "変換開始ボタン").PerformClick()
+            Assert.Equal("ＮＳＦファイルが１件も選択されていません", Dialogs.Find(Of TextBox)(form, "メッセージ表示").Text)
         End Using
     End Sub
 
@@ -177,17 +179,31 @@ Public Class Form1Tests
             If File.Exists(record) Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Assert.Equal(dir & "\tone", File.ReadAllText(record).Trim())
+        Assert.Equal(Path.Combine(dir, "tone"), File.ReadAllText(record).Trim())
     End Sub
 
     <Fact>
-    Public Sub TheMp3SettingsGoIntoPasofamiIni()
-        Using form = Start(), settings As New ＮＳＦ一括高速曲毎変換.ＭＰ３設定
-            settings.Show()
-            Dialogs.Find(Of ComboBox)(settings, "出力ビットレートメニュー").SelectedIndex = 4
-            Dialogs.Find(Of Button)(settings, "ＯＫボタン").PerformClick()
+    Public Sub TheMp3SettingsGoIntoPasofamiIniAndTheMp3()
+        Using dialogs As New Dialogs, form = Start()
+            Using settings As New ＮＳＦ一括高速曲毎変換.ＭＰ３設定
+                settings.Show()
+                Dialogs.Find(Of ComboBox)(settings, "出力ビットレートメニュー").SelectedIndex = 4
+                Dialogs.Find(Of CheckBox)(settings, "CheckBox1").Checked = True
+                Dialogs.Find(Of ComboBox)(settings, "出力最小ビットレートメニュー").SelectedIndex = 8
+                Dialogs.Find(Of ComboBox)(settings, "出力最大ビットレートメニュー").SelectedIndex = 8
+                Dialogs.Find(Of Button)(settings, "ＯＫボタン").PerformClick()
+            End Using
+            Assert.Contains("mp3_out_rate=4", File.ReadAllText(Path.Combine(exeDir, "pasofami.ini")))
+            Convert(form, "MP3")
         End Using
-        Assert.Contains("mp3_out_rate=4", File.ReadAllText(Path.Combine(exeDir, "pasofami.ini")))
+        ' VBR from 128 to 128 kbit/s: every MPEG-1 Layer III frame header gives 128.
+        Dim bytes = File.ReadAllBytes(Directory.GetFiles(Path.Combine(dir, "tone")).OrderBy(Function(f) f).First())
+        Dim rates As New List(Of Integer), at = 0
+        While at + 4 <= bytes.Length AndAlso bytes(at) = &HFF
+            rates.Add({0, 32, 40, 48, 56, 64, 80, 96, 112, 128, 160, 192, 224, 256, 320}(bytes(at + 2) >> 4))
+            at += 144000 * rates.Last() \ 44100 + ((bytes(at + 2) >> 1) And 1)
+        End While
+        Assert.Equal({128}, rates.Distinct())
     End Sub
 
     <Fact>
