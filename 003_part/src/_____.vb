@@ -130,6 +130,47 @@ Public Class 用途名編集
     End Sub
 
     Private Sub 用途名変更ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 用途名変更ToolStripMenuItem.Click
+        Dim i As Integer
+        Dim msg_主 As String = ""
+        Dim 新用途名 As String
+        Dim リスト As String
+
+        For i = 0 To ListView1.Items.Count - 1
+            If ListView1.Items(i).Selected = True Then
+                msg_主 = ListView1.Items(i).SubItems(1).Text
+                Exit For
+            End If
+        Next
+
+        If i > ListView1.Items.Count - 1 Then Exit Sub
+
+        新用途名 = Trim(InputBox("新しい用途名を入力して下さい", "用途名の変更", msg_主))
+        If 新用途名 = "" Then MsgBox("用途名に入力下さい") : Exit Sub
+
+        For j = 0 To ListView1.Items.Count - 1
+            If ListView1.Items(j).SubItems(1).Text() = 新用途名 Then MsgBox("既に同じ用途名で登録されています") : Exit Sub
+        Next
+
+        If 無効文字チェック(新用途名) = True Then
+            MsgBox("用途名に無効な文字が含まれています")
+            Exit Sub
+        End If
+
+        ListView1.Items(i).SubItems(1).Text = 新用途名
+
+        For i = 0 To ListView1.Items.Count - 1
+            用途名リスト(i) = ListView1.Items(i).SubItems(1).Text
+        Next i
+
+        ' The library's list for this 用途名 moves to the new name.
+        リスト = 実行フォルダ名データ & "\ライブラリ管理_" & 現在のライブラリ名 & "_"
+        If System.IO.File.Exists(リスト & msg_主 & ".txt") Then
+            System.IO.File.Delete(リスト & 新用途名 & ".txt")
+            System.IO.File.Move(リスト & msg_主 & ".txt", リスト & 新用途名 & ".txt")
+        End If
+
+        用途名表示処理(ライブラリ作成.用途名表示)
+        If ライブラリ検索_sw <> 0 Then 用途名表示処理(ライブラリ検索.用途名表示)
 
     End Sub
 

@@ -702,6 +702,24 @@ IDO_ck_exist:
     End Sub
 
     Private Sub エミュレータ名指定変更ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles エミュレータ名指定変更ToolStripMenuItem.Click
+        Dim 拡張子 As String = ""
+
+        ' The menu belongs to the extension list (ListView1): its selected extension is set.
+        For Each itm As ListViewItem In ListView1.SelectedItems
+            拡張子 = itm.Text
+        Next
+        If 拡張子 = "" Then Exit Sub
+
+        If 拡張子リスト検索(拡張子) = -1 Then
+            MsgBox("拡張子「" & 拡張子 & "」はライブラリ「" & 現在のライブラリ名 & "」に登録されていません")
+            Exit Sub
+        End If
+
+        ' The main menu's extension list sets it, as its ＥＸＥ１番目設定変更 does for its selected row.
+        For Each itm As ListViewItem In メインメニュー_frm.ListView2.Items
+            itm.Selected = (itm.Text = 拡張子)
+        Next
+        メインメニュー_frm.ＥＸＥ１番目設定変更ToolStripMenuItem.PerformClick()
     End Sub
 
     Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening

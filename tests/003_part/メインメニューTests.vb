@@ -181,6 +181,38 @@ Public Class メインメニューTests
     End Sub
 
     <Fact>
+    Public Sub TheSearchsExtensionGetsItsEmulatorAndItsRowsLaunchThroughIt()
+        Dim record = Path.Combine(dir, "launched.txt")
+        Dim emulator = Path.Combine(dir, "emu")
+        File.WriteAllText(emulator, "#!/bin/sh" & vbLf & "echo ""$1"" > " & record & vbLf)
+        Process.Start("chmod", "+x " & emulator).WaitForExit()
+        Dim game = Path.Combine(dir, "game.xyz")
+        File.WriteAllText(game, "")
+        Using dialogs As New Dialogs, form = Start()
+            Dialogs.Find(Of TextBox)(form, "拡張子入力").Text = "xyz"
+            Dialogs.Find(Of RadioButton)(form, "ＥＸＥ１チェック").Checked = True
+            Dialogs.Find(Of TextBox)(form, "実行EXEファイル名入力１").Text = game
+            Dialogs.Find(Of Button)(form, "拡張子名登録ボタン").PerformClick()
+            File.WriteAllText(Path.Combine(data, "ライブラリ管理_ゲームＲＯＭ_ディフォルト.txt"), game & vbTab & "XYZ" & vbTab & "t" & vbTab & "d" & vbTab & "0" & vbTab & "0" & vbCrLf, Text.Encoding.GetEncoding(932))
+            Dialogs.Find(Of Button)(form, "ライブラリ検索ボタン").PerformClick()
+            Dim finder = Application.OpenForms.OfType(Of ライブラリ管理.ライブラリ検索).Single()
+            Dialogs.Find(Of Button)(finder, "ライブラリ読込ボタン").PerformClick()
+            ' The menu is the extension list's: the XYZ row there gets the emulator.
+            Dialogs.Find(Of ListView)(finder, "ListView1").Items.Cast(Of ListViewItem).Single(Function(r) r.Text = "XYZ").Selected = True
+            dialogs.Answers.Enqueue(emulator)
+            Dialogs.Member(Of ToolStripMenuItem)(finder, "エミュレータ名指定変更ToolStripMenuItem").PerformClick()
+            Dim rows = Dialogs.Find(Of ListView)(finder, "ListView2")
+            rows.Items(0).Selected = True
+            Dialogs.Raise(finder, "ListView2_DoubleClick", rows, EventArgs.Empty)
+            Pump(Function() File.Exists(record))
+            Assert.Equal(game, File.ReadAllText(record).Trim())
+            finder.Close()
+            form.Close()
+        End Using
+        Assert.Contains(",XYZ,,1," & emulator & ",", File.ReadAllText(ini))
+    End Sub
+
+    <Fact>
     Public Sub ClosingKeepsTheTooltipSettingAndTheShortcutIsWritten()
         Dim desktop = Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)).FullName
         Using dialogs As New Dialogs, form = Start()

@@ -312,6 +312,15 @@ Public Class ライブラリ作成Tests
             Dialogs.Find(Of TextBox)(purposes, "用途名入力").Text = "携帯機"
             Dialogs.Find(Of Button)(purposes, "登録ボタン").PerformClick()
             Assert.Contains("携帯機", Dialogs.Find(Of ComboBox)(make, "用途名表示").Items.Cast(Of Object).Select(Function(i) i.ToString()))
+            File.WriteAllText(Path.Combine(data, "ライブラリ管理_ゲームＲＯＭ_携帯機.txt"), "list")
+            Dialogs.Find(Of ListView)(purposes, "ListView1").Items.Cast(Of ListViewItem).Single(Function(r) r.SubItems(1).Text = "携帯機").Selected = True
+            For Each name In {"ディフォルト", "据置機"}
+                dialogs.Answers.Enqueue(name)
+                Dialogs.Member(Of ToolStripMenuItem)(purposes, "用途名変更ToolStripMenuItem").PerformClick()
+            Next
+            Assert.Contains("既に同じ用途名で登録されています", dialogs.Texts)
+            Assert.Equal({"ディフォルト", "据置機"}, Dialogs.Find(Of ComboBox)(make, "用途名表示").Items.Cast(Of Object).Select(Function(i) i.ToString()))
+            Assert.Equal({"ライブラリ管理_ゲームＲＯＭ_据置機.txt"}, Directory.GetFiles(data, "*機.txt").Select(Function(f) Path.GetFileName(f)))
             purposes.Close()
             Dialogs.Find(Of Button)(make, "フォルダー名指定ボタン").PerformClick()
             Dim folders = Opened(Of ライブラリ管理.フォルダ名指定)()
@@ -320,7 +329,7 @@ Public Class ライブラリ作成Tests
             folders.Close()
             CloseAll()
         End Using
-        Assert.Contains("携帯機", File.ReadAllText(Path.Combine(exeDir, "ライブラリー管理.ini")))
+        Assert.Contains("据置機", File.ReadAllText(Path.Combine(exeDir, "ライブラリー管理.ini")))
         Assert.Contains(Path.GetTempPath().TrimEnd("/"c) & vbTab, File.ReadAllText(Path.Combine(data, "ライブラリ管理_フォルダ名指定_ゲームＲＯＭ.txt"), sjis))
     End Sub
 
