@@ -46,6 +46,23 @@ Public Class メインメニューTests
         Next
     End Sub
 
+    ''' <summary>A script that records its first argument in the file.</summary>
+    Private Function RecordingScript(record As String) As String
+        Dim file = Path.Combine(dir, "emu")
+        IO.File.WriteAllText(file, "#!/bin/sh" & vbLf & "echo ""$1"" > " & record & vbLf)
+        Process.Start("chmod", "+x " & file).WaitForExit()
+        Return file
+    End Function
+
+    ''' <summary>Lists the file in ゲームＲＯＭ's default list and opens ライブラリ検索 on it.</summary>
+    Private Function Search(form As Form, file As String, extension As String) As Form
+        IO.File.WriteAllText(Path.Combine(data, "ライブラリ管理_ゲームＲＯＭ_ディフォルト.txt"), file & vbTab & extension & vbTab & "t" & vbTab & "d" & vbTab & "0" & vbTab & "0" & vbCrLf, Text.Encoding.GetEncoding(932))
+        Dialogs.Find(Of Button)(form, "ライブラリ検索ボタン").PerformClick()
+        Dim finder = Application.OpenForms.OfType(Of ライブラリ管理.ライブラリ検索).Single()
+        Dialogs.Find(Of Button)(finder, "ライブラリ読込ボタン").PerformClick()
+        Return finder
+    End Function
+
     <Fact>
     Public Sub StartWithoutIniShowsTheDefaults()
         Using form = Start()
@@ -90,10 +107,7 @@ Public Class メインメニューTests
         Using dialogs As New Dialogs, parent As New Parent
             parent.Show()
             Using form = Start(CInt(parent.Handle).ToString("X8"))
-                File.WriteAllText(Path.Combine(data, "ライブラリ管理_ゲームＲＯＭ_ディフォルト.txt"), game & vbTab & "NES" & vbTab & "t" & vbTab & "d" & vbTab & "0" & vbTab & "0" & vbCrLf, Text.Encoding.GetEncoding(932))
-                Dialogs.Find(Of Button)(form, "ライブラリ検索ボタン").PerformClick()
-                Dim finder = Application.OpenForms.OfType(Of ライブラリ管理.ライブラリ検索).Single()
-                Dialogs.Find(Of Button)(finder, "ライブラリ読込ボタン").PerformClick()
+                Dim finder = Search(form, game, "NES")
                 Dialogs.Find(Of ListView)(finder, "ListView2").Items(0).Selected = True
                 Dialogs.Raise(finder, "ListView2_DoubleClick", Dialogs.Find(Of ListView)(finder, "ListView2"), EventArgs.Empty)
                 Pump(Function() parent.Received.Count > 1 AndAlso parent.Received.Last().LParam = IntPtr.Zero)
@@ -151,9 +165,7 @@ Public Class メインメニューTests
     <Fact>
     Public Sub RegistersAnExtensionWhoseExesExistAndLaunchesThroughIt()
         Dim record = Path.Combine(dir, "launched.txt")
-        Dim emulator = Path.Combine(dir, "emu")
-        File.WriteAllText(emulator, "#!/bin/sh" & vbLf & "echo ""$1"" > " & record & vbLf)
-        Process.Start("chmod", "+x " & emulator).WaitForExit()
+        Dim emulator = RecordingScript(record)
         File.WriteAllText(Path.Combine(dir, "game.abc"), "")
         Using dialogs As New Dialogs, form = Start()
             Dialogs.Find(Of TextBox)(form, "拡張子入力").Text = "abc"
@@ -183,9 +195,7 @@ Public Class メインメニューTests
     <Fact>
     Public Sub TheSearchsExtensionGetsItsEmulatorAndItsRowsLaunchThroughIt()
         Dim record = Path.Combine(dir, "launched.txt")
-        Dim emulator = Path.Combine(dir, "emu")
-        File.WriteAllText(emulator, "#!/bin/sh" & vbLf & "echo ""$1"" > " & record & vbLf)
-        Process.Start("chmod", "+x " & emulator).WaitForExit()
+        Dim emulator = RecordingScript(record)
         Dim game = Path.Combine(dir, "game.xyz")
         File.WriteAllText(game, "")
         Using dialogs As New Dialogs, form = Start()
@@ -193,10 +203,7 @@ Public Class メインメニューTests
             Dialogs.Find(Of RadioButton)(form, "ＥＸＥ１チェック").Checked = True
             Dialogs.Find(Of TextBox)(form, "実行EXEファイル名入力１").Text = game
             Dialogs.Find(Of Button)(form, "拡張子名登録ボタン").PerformClick()
-            File.WriteAllText(Path.Combine(data, "ライブラリ管理_ゲームＲＯＭ_ディフォルト.txt"), game & vbTab & "XYZ" & vbTab & "t" & vbTab & "d" & vbTab & "0" & vbTab & "0" & vbCrLf, Text.Encoding.GetEncoding(932))
-            Dialogs.Find(Of Button)(form, "ライブラリ検索ボタン").PerformClick()
-            Dim finder = Application.OpenForms.OfType(Of ライブラリ管理.ライブラリ検索).Single()
-            Dialogs.Find(Of Button)(finder, "ライブラリ読込ボタン").PerformClick()
+            Dim finder = Search(form, game, "XYZ")
             ' The menu is the extension list's: the XYZ row there gets the emulator.
             Dialogs.Find(Of ListView)(finder, "ListView1").Items.Cast(Of ListViewItem).Single(Function(r) r.Text = "XYZ").Selected = True
             dialogs.Answers.Enqueue(emulator)
