@@ -1157,7 +1157,12 @@ namespace ＮＳＦ曲番変更とプレイ時間設定
 									return;
 								}
 							}
-							TBL_ARA[TBL_CTR] = (byte)(int.Parse(Strings.Trim(ListView1.Items[k].SubItems[1].Text)) - 1);
+							int 元曲番;
+							if (!int.TryParse(Strings.Trim(ListView1.Items[k].SubItems[1].Text), out 元曲番) || 元曲番 < 1) {
+								Interaction.MsgBox("新曲番「" + Conversions.ToString(k + 1) + "」の元曲番が正しくありません");
+								return;
+							}
+							TBL_ARA[TBL_CTR] = (byte)(元曲番 - 1);
 							SndTime_TMP = 0;
 							if (ListView1.Items[k].SubItems[2].Text == "") {
 								ListView1.Items[k].SubItems[2].Text = Strings.Trim(デフォルト時間入力.Text);
@@ -1166,10 +1171,19 @@ namespace ＮＳＦ曲番変更とプレイ時間設定
 							}
 							InfoSPLITOP = new char[] { ':' };
 							InfoSPLITDAT = Strings.Trim(ListView1.Items[k].SubItems[2].Text).Split(InfoSPLITOP);
-							if (InfoSPLITDAT.Length == 1)
-								SndTime_TMP = int.Parse(Strings.Trim(InfoSPLITDAT[0]));
-							if (InfoSPLITDAT.Length == 2)
-								SndTime_TMP = int.Parse(Conversions.ToString((Conversions.ToDouble(Strings.Trim(InfoSPLITDAT[0])) * 60) + int.Parse(Strings.Trim(InfoSPLITDAT[1]))));
+							double 分数;
+							int 秒数;
+							if (InfoSPLITDAT.Length == 1 && !int.TryParse(Strings.Trim(InfoSPLITDAT[0]), out SndTime_TMP)) {
+								Interaction.MsgBox("新曲番「" + Conversions.ToString(k + 1) + "」のプレイ時間が正しくありません");
+								return;
+							}
+							if (InfoSPLITDAT.Length == 2) {
+								if (!double.TryParse(Strings.Trim(InfoSPLITDAT[0]), out 分数) || !int.TryParse(Strings.Trim(InfoSPLITDAT[1]), out 秒数)) {
+									Interaction.MsgBox("新曲番「" + Conversions.ToString(k + 1) + "」のプレイ時間が正しくありません");
+									return;
+								}
+								SndTime_TMP = (int)Math.Round(分数 * 60 + 秒数);
+							}
 							TBL_ARA_H[TBL_CTR] = (byte)(SndTime_TMP / 256);
 							TBL_ARA_L[TBL_CTR] = (byte)(SndTime_TMP & 0xFF);
 							TBL_CTR = TBL_CTR + 1;
@@ -1371,6 +1385,10 @@ namespace ＮＳＦ曲番変更とプレイ時間設定
 				Interaction.MsgBox("曲順設定入力でオリジナル曲番をカンマ(,)で区切って順に指定して下さい");
 				return;
 			}
+			if (文字割.Length > ListView1.Items.Count) {
+				Interaction.MsgBox("曲番の数が多すぎます(最大" + Conversions.ToString(ListView1.Items.Count) + ")");
+				return;
+			}
 			for (k = 0; k <= 文字割.Length - 1; k++) {
 				文字 = Strings.Trim(文字割[k]);
 				数字 = 0;
@@ -1382,6 +1400,9 @@ namespace ＮＳＦ曲番変更とプレイ時間設定
 					Interaction.MsgBox("数値でない文字があります「" + 文字 + "」");
 					return;
 				}
+			}
+			for (k = 文字割.Length; k <= ListView1.Items.Count - 1; k++) {
+				ListView1.Items[k].SubItems[1].Text = "";
 			}
 			Module1.リストビュー２色設定(ListView1, Color.Aquamarine, Color.LightYellow);
 		}
