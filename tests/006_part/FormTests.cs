@@ -131,6 +131,33 @@ public class FormTests
 	}
 
 	[Fact]
+	public void ABulkSetReplacesTheWholeOrderAndBadRowsAreRefused()
+	{
+		using (var dialogs = new Dialogs())
+		using (var form = Start(MakeNsf())) {
+			Write(form, "1,2,3,4", true);
+			Rows(form).Items[0].SubItems[2].Text = "0.01:00";
+			var nsf = Write(form, "3,1", true);
+			Assert.Equal(2, nsf[6]);
+			Assert.Equal(1, nsf[128 + 8 + 128 + 4]);
+
+			Dialogs.Find<TextBox>(form, "曲順設定入力").Text = string.Join(",", Enumerable.Repeat("1", 65));
+			Dialogs.Find<Button>(form, "一括設定ボタン").PerformClick();
+			Assert.Equal("曲番の数が多すぎます(最大64)", dialogs.Texts.Last());
+
+			var output = Path.Combine(dir, "out.nsf");
+			File.Delete(output);
+			Rows(form).Items[0].SubItems[1].Text = "x";
+			Dialogs.Find<Button>(form, "出力NSFファイル名作成ボタン").PerformClick();
+			Rows(form).Items[0].SubItems[1].Text = "3";
+			Rows(form).Items[0].SubItems[2].Text = "abc";
+			Dialogs.Find<Button>(form, "出力NSFファイル名作成ボタン").PerformClick();
+			Assert.Equal(new[] { "新曲番「1」の元曲番が正しくありません", "新曲番「1」のプレイ時間が正しくありません" }, dialogs.Texts.Skip(dialogs.Texts.Count - 2));
+			Assert.False(File.Exists(output));
+		}
+	}
+
+	[Fact]
 	public void EditsTheListByClickEnterAndContextMenu()
 	{
 		using (var dialogs = new Dialogs())
