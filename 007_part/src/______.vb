@@ -289,7 +289,12 @@ Public Class 曲順変更設定
         For int_ctr_1 = 0 To 32
 
             If ListView1.Items(int_ctr_1).SubItems(1).Text = "" Then Exit For
-            TBL_ARA(TBL_CTR) = Integer.Parse(Trim(ListView1.Items(int_ctr_1).SubItems(1).Text)) - 1
+            Dim 元曲番 As Integer
+            If Not Integer.TryParse(Trim(ListView1.Items(int_ctr_1).SubItems(1).Text), 元曲番) OrElse 元曲番 < 1 Then
+                MsgBox("新曲番「" & CStr(int_ctr_1 + 1) & "」の元曲番が正しくありません")
+                Exit Sub
+            End If
+            TBL_ARA(TBL_CTR) = 元曲番 - 1
             TBL_CTR = TBL_CTR + 1
         Next
         総曲数表示.Text = CStr(TBL_CTR)
@@ -528,6 +533,10 @@ Public Class 曲順変更設定
 
         If buf_str01.Length = 0 Then
             MsgBox("曲順設定入力でオリジナル曲番をカンマ(,)で区切って順に指定して下さい")
+            Exit Sub
+        End If
+        If buf_str01.Length > ListView1.Items.Count Then
+            MsgBox("曲番の数が多すぎます(最大" & CStr(ListView1.Items.Count) & ")")
             Exit Sub
         End If
 

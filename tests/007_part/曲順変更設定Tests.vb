@@ -126,6 +126,21 @@ Public Class 曲順変更設定Tests
     End Sub
 
     <Fact>
+    Public Sub ARowThatIsNoSongNumberAndTooManyNumbersAreRefused()
+        Using dialogs As New Dialogs, form = Start(MakeNsf("in.nsf"))
+            Dialogs.Find(Of TextBox)(form, "曲順設定入力").Text = String.Join(",", Enumerable.Repeat("1", 34))
+            Dialogs.Find(Of Button)(form, "一括設定ボタン").PerformClick()
+            Rows(form).Items(0).SubItems(1).Text = "x"
+            Dim output = Path.Combine(dir, "out.nsf")
+            File.Delete(output)
+            Dialogs.Find(Of TextBox)(form, "出力NSFファイル名").Text = output
+            Dialogs.Find(Of Button)(form, "出力NSFファイル名作成ボタン").PerformClick()
+            Assert.Equal({"曲番の数が多すぎます(最大33)", "新曲番「1」の元曲番が正しくありません"}, dialogs.Texts)
+            Assert.False(File.Exists(output))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SettingsComeBackAfterSaving()
         Dim settings = CType(GetType(曲順変更設定).Assembly.GetType("ＮＳＦ曲番変更設定.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
         settings("入力NSFファイル名") = "/music/保存.nsf"
