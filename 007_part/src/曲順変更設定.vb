@@ -200,14 +200,14 @@ Public Class 曲順変更設定
             intmem = lvwitem.Index
         Next
 
-        Dim toriusa_001 As String = InputBox("新曲番「" & CStr(intmem + 1) & _
+        Dim 入力元曲番 As String = InputBox("新曲番「" & CStr(intmem + 1) & _
                                              "」に対するNSFの元(オリジナル)曲番を入力して下さい", _
                                              "オリジナル曲番設定", _
                                              元曲番)
 
 
         'リストビューのサブアイテムに修正文字列を入力
-        ListView1.Items(intmem).SubItems(1).Text = toriusa_001
+        ListView1.Items(intmem).SubItems(1).Text = 入力元曲番
 
     End Sub
 
@@ -222,20 +222,18 @@ Public Class 曲順変更設定
         Dim int_bgn_ofs As Integer = 0
         Dim int_adr_saki As Integer = 0
 
-        Dim int_ccase As Integer
-        Dim int_ari As Integer
-        Dim hanbetu_mem As String
-        Dim Isstop_mem As String
-        Dim msg_mem As String
-        Dim Fullst_mem As String
+        Dim バンク形式 As Integer
+        Dim 比較結果 As Integer
+        Dim 拡張子 As String
+        Dim 出力ファイル名 As String
+        Dim 出力ファイルフルネーム As String
 
-        Dim isstok_moji_ARY() As Byte = {CByte(0), CByte(0), CByte(0), CByte(0), CByte(0), CByte(0), CByte(0), CByte(0)}
+        Dim ゼロ８バイト() As Byte = {CByte(0), CByte(0), CByte(0), CByte(0), CByte(0), CByte(0), CByte(0), CByte(0)}
         Dim int_ctr_1 As Integer = 0
         Dim int_ctr_2 As Integer = 0
 
-        Fullst_mem = ""
-        Isstop_mem = ""
-        msg_mem = ""
+        出力ファイルフルネーム = ""
+        出力ファイル名 = ""
 
         If 入力NSFファイル名.Text = "" Then
             MsgBox("入力ファイル名を指定して下さい")
@@ -250,16 +248,16 @@ Public Class 曲順変更設定
         ' This adds ".nsf" unless the name already ends with it in any letter case. For example,
         ' "out" becomes "out.nsf", and "a.NSF" stays as it is.
         If 出力NSFファイル名.Text.Length < 4 Then 出力NSFファイル名.Text = 出力NSFファイル名.Text & ".nsf"
-        hanbetu_mem = Mid(出力NSFファイル名.Text, 出力NSFファイル名.Text.Length - 3)
-        int_ari = StrComp(hanbetu_mem, ".nsf", vbTextCompare)
-        If Not int_ari = 0 Then
+        拡張子 = Mid(出力NSFファイル名.Text, 出力NSFファイル名.Text.Length - 3)
+        比較結果 = StrComp(拡張子, ".nsf", vbTextCompare)
+        If Not 比較結果 = 0 Then
             出力NSFファイル名.Text = 出力NSFファイル名.Text & ".nsf"
         End If
-        Fullst_mem = Path.GetFullPath(出力NSFファイル名.Text)
+        出力ファイルフルネーム = Path.GetFullPath(出力NSFファイル名.Text)
 
         '出力ファイルが既にあれば警告のメッセージボックス
-        If File.Exists(Fullst_mem) Then
-            Dim Result_mem = MessageBox.Show("書き込むファイル「" & Fullst_mem & "」が既にありますが上書きしますか？", _
+        If File.Exists(出力ファイルフルネーム) Then
+            Dim Result_mem = MessageBox.Show("書き込むファイル「" & 出力ファイルフルネーム & "」が既にありますが上書きしますか？", _
                                              "NSFファイルの書込", _
                                              MessageBoxButtons.YesNo)
             If Result_mem = DialogResult.No Then
@@ -269,8 +267,7 @@ Public Class 曲順変更設定
 
         'ファイル状況がOKなら以下にスルーする。
 
-        Isstop_mem = 入力NSFファイル名.Text
-        msg_mem = 出力NSFファイル名.Text
+        出力ファイル名 = 出力NSFファイル名.Text
 
         If ListView1.Items.Count = 0 Then
             MsgBox("順番リストの件数がゼロです")
@@ -300,10 +297,10 @@ Public Class 曲順変更設定
         総曲数表示.Text = CStr(TBL_CTR)
 
         ' Any nonzero byte in header 112..119 (the bank setup bytes) selects the bank-switched
-        ' layout. int_ccase starts at 0 otherwise.
-        int_ari = MemComp(NSF_HED, 112, isstok_moji_ARY, 0, 8) 'ロードアドレスバンク重複検査
-        If Not int_ari = 0 Then
-            int_ccase = 1
+        ' layout. バンク形式 starts at 0 otherwise.
+        比較結果 = MemComp(NSF_HED, 112, ゼロ８バイト, 0, 8) 'ロードアドレスバンク重複検査
+        If Not 比較結果 = 0 Then
+            バンク形式 = 1
         End If
 
         ' Option 1 makes the 8-byte stub plus the table end exactly at the bank's 4096-byte edge.
@@ -349,10 +346,10 @@ Public Class 曲順変更設定
             NSF_HED_NEW(14 + int_ctr_1) = song_mem(int_ctr_1)
         Next
 
-        Dim ALT_mem As Byte() = System.Text.Encoding.GetEncoding("sjis").GetBytes(アーティスト表示入力.Text)
-        For int_ctr_1 = 0 To ALT_mem.Length - 1
+        Dim artist_mem As Byte() = System.Text.Encoding.GetEncoding("sjis").GetBytes(アーティスト表示入力.Text)
+        For int_ctr_1 = 0 To artist_mem.Length - 1
             If int_ctr_1 = 31 Then Exit For
-            NSF_HED_NEW(46 + int_ctr_1) = ALT_mem(int_ctr_1)
+            NSF_HED_NEW(46 + int_ctr_1) = artist_mem(int_ctr_1)
         Next
 
         Dim copy_mem As Byte() = System.Text.Encoding.GetEncoding("sjis").GetBytes(コピーライト表示入力.Text)
@@ -361,7 +358,7 @@ Public Class 曲順変更設定
             NSF_HED_NEW(78 + int_ctr_1) = copy_mem(int_ctr_1)
         Next
 
-        If int_ccase = 0 Then ' int_ccase=0の時はバンク構造には関係しない。
+        If バンク形式 = 0 Then ' バンク形式=0の時はバンク構造には関係しない。
             ' If appending would pass 0xFFFF, the stub is moved down so that stub plus table end
             ' at 65535. For example, 5 songs give init 65523.
             If NSF_LST_ADR + 8 + TBL_CTR > 65535 Then
@@ -391,7 +388,7 @@ Public Class 曲順変更設定
 
             MemCopy2(NSF_USR, 0, NSF_DAT, int_all_siz, TBL_CTR + 8)
 
-            Dim fsWrite1 As New System.IO.FileStream(msg_mem, _
+            Dim fsWrite1 As New System.IO.FileStream(出力ファイル名, _
                                                      System.IO.FileMode.Create, _
                                                      System.IO.FileAccess.Write)
 
@@ -402,7 +399,7 @@ Public Class 曲順変更設定
         Else
             '--------------------- ファイル内容がバンク単位形式時----------------------------
 
-            Dim fsWrite As New System.IO.FileStream(msg_mem, _
+            Dim fsWrite As New System.IO.FileStream(出力ファイル名, _
                                                                System.IO.FileMode.Create, _
                                                                System.IO.FileAccess.Write)
 
@@ -461,7 +458,7 @@ Public Class 曲順変更設定
         End If
 
         If 全リスト作成_SW = 0 Then _
-        MsgBox("ファイル名「" & Fullst_mem & "」の書込が終了しました")
+        MsgBox("ファイル名「" & 出力ファイルフルネーム & "」の書込が終了しました")
 
     End Sub
 
