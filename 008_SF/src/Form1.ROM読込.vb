@@ -429,11 +429,11 @@ Partial Public Class Form1
         ' An INDEX of -1 from the failure paths in 読込 falls into the Else branch and reads row 0.
         If INDEX > 0 Then
             For i As Integer = 0 To INDEX
-                Dim Ironage As Integer = Me.Hidden_Sector(i, 1)
-                Dim StartAddress As Integer = Me.Hidden_Sector(i, 2)
+                Dim フラッシュブロック数 As Integer = Me.Hidden_Sector(i, 1)
+                Dim SRAMブロック数 As Integer = Me.Hidden_Sector(i, 2)
 
-                F_PLOCK_TOTAL = F_PLOCK_TOTAL + Ironage
-                B_PLOCK_TOTAL = B_PLOCK_TOTAL + StartAddress
+                F_PLOCK_TOTAL = F_PLOCK_TOTAL + フラッシュブロック数
+                B_PLOCK_TOTAL = B_PLOCK_TOTAL + SRAMブロック数
             Next
         Else
             F_PLOCK_TOTAL = Me.Hidden_Sector(0, 1)
