@@ -1171,19 +1171,15 @@ namespace ＮＳＦ曲番変更とプレイ時間設定
 							}
 							InfoSPLITOP = new char[] { ':' };
 							InfoSPLITDAT = Strings.Trim(ListView1.Items[k].SubItems[2].Text).Split(InfoSPLITOP);
-							double 分数;
-							int 秒数;
-							if (InfoSPLITDAT.Length == 1 && !int.TryParse(Strings.Trim(InfoSPLITDAT[0]), out SndTime_TMP)) {
+							double 分数 = 0;
+							int 秒数 = 0;
+							if (InfoSPLITDAT.Length == 1 && !int.TryParse(Strings.Trim(InfoSPLITDAT[0]), out SndTime_TMP)
+								|| InfoSPLITDAT.Length == 2 && !(double.TryParse(Strings.Trim(InfoSPLITDAT[0]), out 分数) && int.TryParse(Strings.Trim(InfoSPLITDAT[1]), out 秒数))) {
 								Interaction.MsgBox("新曲番「" + Conversions.ToString(k + 1) + "」のプレイ時間が正しくありません");
 								return;
 							}
-							if (InfoSPLITDAT.Length == 2) {
-								if (!double.TryParse(Strings.Trim(InfoSPLITDAT[0]), out 分数) || !int.TryParse(Strings.Trim(InfoSPLITDAT[1]), out 秒数)) {
-									Interaction.MsgBox("新曲番「" + Conversions.ToString(k + 1) + "」のプレイ時間が正しくありません");
-									return;
-								}
+							if (InfoSPLITDAT.Length == 2)
 								SndTime_TMP = (int)Math.Round(分数 * 60 + 秒数);
-							}
 							TBL_ARA_H[TBL_CTR] = (byte)(SndTime_TMP / 256);
 							TBL_ARA_L[TBL_CTR] = (byte)(SndTime_TMP & 0xFF);
 							TBL_CTR = TBL_CTR + 1;
