@@ -70,6 +70,8 @@ Public Class 履歴表示
     End Sub
 
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
+        ' The first click of a double-click has already launched the row through ListView1_Click.
+        マウス右 = 1
         行クリック(sender)
     End Sub
 
