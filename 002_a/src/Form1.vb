@@ -72,7 +72,7 @@ Public Class Form1
             拡張子名(i).BackColor = Color.Khaki
             拡張子名(i).Font = New Font("Arial", 9.0!, FontStyle.Bold)
             拡張子名(i).Text = 拡張子リスト(i)
-            ゲーム機名(i).TextAlign = ContentAlignment.MiddleLeft
+            拡張子名(i).TextAlign = ContentAlignment.MiddleLeft
             Me.Controls.Add(拡張子名(i))
             Panel1.Controls.Add(拡張子名(i))
             posy = posy + 24
@@ -178,6 +178,7 @@ Public Class Form1
             i = Integer.Parse(Microsoft.VisualBasic.Mid$(sender.name, sender.name.length - 1, 2))
             エミュレータＥＸＥ名(i).Text = fd.FileName
         End If
+        fd.Dispose()
 
     End Sub
 
