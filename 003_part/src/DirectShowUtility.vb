@@ -67,12 +67,18 @@ Public Module DirectShowUtility
             MyBase.New()
             ' Exceptions from OpenFile, including DirectShowException, propagate out of the
             ' constructor.
-            OpenFile(Filename)
+            Try
+                OpenFile(Filename)
+            Catch
+                Destroy()
+                Throw
+            End Try
         End Sub
         '/// <summary>
         '/// デストラクタ
         '/// </summary>
         Public Sub Dispose() Implements IDisposable.Dispose
+            mParentControl = Nothing
             Destroy()
             System.GC.SuppressFinalize(Me)
         End Sub
