@@ -130,6 +130,7 @@ Module Module1
 
 
     Public text_file As System.IO.StreamWriter
+    Private コンソール出力ファイル As System.IO.StreamWriter
 
     Public Declare Function WritePrivateProfileString Lib "KERNEL32.DLL" Alias "WritePrivateProfileStringA" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     Public Declare Function GetPrivateProfileString Lib "KERNEL32.DLL" Alias "GetPrivateProfileStringA" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
@@ -390,6 +391,8 @@ Module Module1
             End If
             ' Under 1KB of PRG there is no block to sum, so no title.
             If PRGバイト数 < 1024 Then
+                FS1.Close()
+                FS1.Dispose()
                 Return ""
             End If
             ' The seek is from just past the 16-byte header. Value 20 reads file offsets 0x110 to
@@ -995,7 +998,9 @@ lp1:
 
     End Function
     Public Function フォルダー削除と作成(ByVal フォルダー名 As String) As Integer
-        My.Computer.FileSystem.DeleteDirectory(フォルダー名, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
+        If System.IO.Directory.Exists(フォルダー名) Then
+            My.Computer.FileSystem.DeleteDirectory(フォルダー名, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
+        End If
         System.IO.Directory.CreateDirectory(フォルダー名)
         Return 0
     End Function
@@ -1272,7 +1277,12 @@ lp1:
     Public Sub コンソール出力先を変更(ByVal p_sw As Integer)
 
         If p_sw = 0 Then
+            If コンソール出力ファイル IsNot Nothing Then
+                コンソール出力ファイル.Close()
+                コンソール出力ファイル = Nothing
+            End If
             Dim result_w As New System.IO.StreamWriter(実行フォルダ名データ & "\" & "console.txt")
+            コンソール出力ファイル = result_w
 
             result_w.AutoFlush = True
 
@@ -1290,6 +1300,10 @@ lp1:
 
             'コンソールの出力先を変更する
             Console.SetOut(console_w)
+            If コンソール出力ファイル IsNot Nothing Then
+                コンソール出力ファイル.Close()
+                コンソール出力ファイル = Nothing
+            End If
 
         End If
     End Sub
@@ -1497,6 +1511,8 @@ lp1:
         Dim MD_SUM_prg() As Byte
         prg_get_len = CInt(FS1.Length)
         If prg_get_len <= &H200 Then
+            FS1.Close()
+            FS1.Dispose()
             Return -1
         End If
 
@@ -1602,6 +1618,8 @@ xx1:
 
         ' Files of 0x200 bytes or less return -1 with no title.
         If FDS_CRC_SIZ2 <= &H200 Then
+            FS2.Close()
+            FS2.Dispose()
             Return -1
         End If
         FS2.Read(FDS_34_PRG, 0, &H10)
@@ -1931,7 +1949,7 @@ lp1:
             CKSUM1 = CKSUM1 + CKSUM2 * (ff \ kk)
         End If
 
-        sum1 = CInt(CStr(CKSUM1) & CStr(255 + 256 * 255))
+        sum1 = CKSUM1 And (255 + 256 * 255)
 
         Return sum1
     End Function
