@@ -144,7 +144,7 @@ void *GetCurrentProcess(void)
 
 /* LoadLibraryW / FreeLibrary, for the programs that check an archive DLL's presence: the answer is
    whether its stand-in stands beside this library. */
-int LoadLibraryW(const unsigned short *name)
+void *LoadLibraryW(const unsigned short *name)
 {
     static const char *map[][2] = { { "unzip32.dll", "libunarc32.so" }, { "unlha32.dll", "libunarc32.so" },
                                     { "lmzip64.dll", "libunarc64.so" }, { "lmlha64.dll", "libunarc64.so" } };
@@ -156,12 +156,12 @@ int LoadLibraryW(const unsigned short *name)
         if (strcmp(dll, map[i][0])) continue;
         snprintf(path, sizeof path, "%s", info.dli_fname);
         strcpy(strrchr(path, '/') ? strrchr(path, '/') + 1 : path, map[i][1]);
-        return access(path, R_OK) == 0;
+        return access(path, R_OK) == 0 ? (void *)1 : NULL;
     }
     return 0;
 }
 
-int FreeLibrary(int module)
+int FreeLibrary(void *module)
 {
     return module != 0;
 }

@@ -42,9 +42,9 @@ Module Module2
     ''' and 0 otherwise, because on failure the function ends without a Return.
     ''' </summary>
     Public Function ライブラリチェック(ByVal ＤＬＬ名 As String) As Integer
-        Dim lH As Integer
+        Dim lH As IntPtr
         lH = LoadLibraryW(ＤＬＬ名)   'ＤＬＬ読み込み
-        If lH <> 0 Then
+        If lH <> IntPtr.Zero Then
             FreeLibrary(lH)
             Return 1
         End If
@@ -57,8 +57,8 @@ Module Module2
     Public Function 比較(ByVal a() As Byte, ByVal b() As Byte, ByVal len As Integer) As Integer
         Return memcmp(a, b, CType(CULng(len), UIntPtr))
     End Function
-    Private Declare Function LoadLibraryW Lib "kernel32" (<MarshalAs(UnmanagedType.LPWStr)> ByVal lpLibFileName As String) As Integer
-    Private Declare Function FreeLibrary Lib "kernel32" (ByVal hLibModule As Integer) As Boolean
+    Private Declare Function LoadLibraryW Lib "kernel32" (<MarshalAs(UnmanagedType.LPWStr)> ByVal lpLibFileName As String) As IntPtr
+    Private Declare Function FreeLibrary Lib "kernel32" (ByVal hLibModule As IntPtr) As Boolean
 
     Public Function LZH解凍(ByVal ZIPファイル名 As String, ByVal 解凍フォルダ名 As String, ByRef ZIP内部拡張子 As String, ByRef CRC応答 As String) As String
         Dim lpBin(bin_len - 1) As Byte
@@ -758,6 +758,7 @@ Module Module2
         Dim timestamp As DateTime
 
         '解凍する
+        検索拡張子 = 拡張子
         If ビット６４ = 0 Then
             CmdLine = " e -c1 -m1 -n -gm """ & ZIPファイル名 & """ """ & 解凍フォルダ名 & "\"" *" & 検索拡張子
             st = Unlha(0, CmdLine, Str, 4096)
