@@ -96,8 +96,8 @@ Public Class 重複チェック
         Dim k As Integer
         Dim m As Integer
         Dim Ia As Integer
-        Dim n As Integer
-        Dim cnt As Integer
+        Dim n As Long
+        Dim cnt As Long
         Dim 最終End As Integer
         Dim 表示色 As Integer
         Dim 先頭表示 As Integer
@@ -115,6 +115,7 @@ Public Class 重複チェック
 
         チェック中止 = 0
         開始時刻 = Now
+        ListView1.Items.Clear()
         ListView1.BeginUpdate()
 
         Timer1.Enabled = True
@@ -140,7 +141,7 @@ Public Class 重複チェック
                 m = 0
             Else
 
-                n = Integer.Parse(ListView3.Items(ix).SubItems(7).Text)
+                n = Long.Parse(ListView3.Items(ix).SubItems(7).Text)
                 If n = 0 Then Continue For 'バイトデータセットなしの場合、次の行へ
 
                 ' Rows arrive sorted by byte size, so files of equal size sit next to each other.
