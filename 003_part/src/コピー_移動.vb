@@ -197,6 +197,9 @@ Public Class コピー_移動
                     Else
 
                         If ファイルの内容が同じならばスキップする.Checked = True Then
+                            com_fs1 = Nothing
+                            com_fs2 = Nothing
+                            Try
                             com_fs1 = New FileStream(Entry_filename_path, FileMode.Open, FileAccess.Read)
                             com_fs2 = New FileStream(Save_filename, FileMode.Open, FileAccess.Read)
                             ' Files of different length cannot match, so they go straight to the
@@ -228,6 +231,14 @@ Public Class コピー_移動
                                 If コピー_移動_区分 = 1 Then GoTo sakujo
                                 GoTo tugi
                             End If
+                            Catch
+                                If com_fs1 IsNot Nothing Then com_fs1.Dispose()
+                                If com_fs2 IsNot Nothing Then com_fs2.Dispose()
+                                err_flg = 1
+                                err_cnt += 1
+                                Result = "エラー有"
+                                GoTo tugi
+                            End Try
                         End If
 
 ' Reached by any clash under the two remaining options: differing content, or the numbered-name
@@ -281,7 +292,7 @@ chk_yomikae:
 sakujo:
                 ' Reached after the write, or directly from the identical-content check in move
                 ' mode.
-                If コピー_移動_区分 = 1 Then Call DeleteFile(Entry_filename_path, 1)
+                If コピー_移動_区分 = 1 AndAlso err_flg = 0 AndAlso System.IO.File.Exists(If(置き換えSW = 0, Save_filename, Save_path_name)) Then Call DeleteFile(Entry_filename_path, 1)
             End If
 
 tugi:
