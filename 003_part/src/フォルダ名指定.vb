@@ -147,6 +147,11 @@ Public Class フォルダ名指定
             'リスト再設定
             For i = 0 To ListView1.Items.Count - 1
                 フォルダ名指定リスト(i) = ListView1.Items(i).SubItems(1).Text
+                If ListView1.Items(i).Checked Then
+                    フォルダ名指定フラグ(i) = 1
+                Else
+                    フォルダ名指定フラグ(i) = 0
+                End If
             Next
             フォルダ名指定リスト数 = ListView1.Items.Count
 
