@@ -87,6 +87,8 @@ Partial Public Class メインメニュー
         ' drop is possible.
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
+        Else
+            Exit Sub
         End If
         Dim s As String = ""
         ' ドロップされたファイル一覧を取得する
@@ -129,6 +131,8 @@ Partial Public Class メインメニュー
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
+        Else
+            Exit Sub
         End If
         Dim s As String = ""
         ' ドロップされたファイル一覧を取得する
@@ -164,6 +168,8 @@ Partial Public Class メインメニュー
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
+        Else
+            Exit Sub
         End If
         Dim s As String = ""
         ' ドロップされたファイル一覧を取得する
