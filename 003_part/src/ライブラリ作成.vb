@@ -346,6 +346,7 @@ Public Class ライブラリ作成
         System.Windows.Forms.Application.DoEvents()
         ListView3.BeginUpdate()
 
+        Try
         If ドライブ指定チェックボタン.Checked Then
             For i = 0 To ListView1.Items.Count - 1
                 If ListView1.Items(i).Checked Then
@@ -375,8 +376,10 @@ Public Class ライブラリ作成
         End If
         ' The finish step runs whether the search completed or was stopped, so the UI is always
         ' re-enabled.
-        Call 検索終了処理()
-        Call テスト書込クローズ()
+        Finally
+            Call 検索終了処理()
+            Call テスト書込クローズ()
+        End Try
     End Sub
 
     Sub 検索終了処理()
@@ -403,7 +406,7 @@ Public Class ライブラリ作成
             ライブラリ作成完了_SW = 0
         End If
 
-        ライブラリ作成検索フラグ = 1  '        検索中フラグ
+        ライブラリ作成検索フラグ = 0  '        検索中フラグ
         検索中止ボタン.Enabled = False
         ZIPチェック.Enabled = True
         LZHチェック.Enabled = True
@@ -477,7 +480,7 @@ Public Class ライブラリ作成
         Try
             files = System.IO.Directory.GetFiles(フォルダー名, "*.*")
             検索ファイル数 += files.Length
-            検索ファイル数表示.Text = Format(検索ファイル数 + 1, "#,###,##0")
+            検索ファイル数表示.Text = Format(検索ファイル数, "#,###,##0")
             System.Windows.Forms.Application.DoEvents()
         Catch
             ' When the file list cannot be read, the file loop is skipped but the subfolders are
