@@ -108,9 +108,9 @@ Public Class お気に入り表示
             sender.ListViewItemSorter = New ListViewItemComparer(e.Column)   '列ソートの動作設定
             sender.Sort()
             For i = 0 To (sender.Items.Count - 1)
-                ' Uses six digits here but five in お気に入り表示処理, so row 12 shows as 000012 after a
-                ' sort and 00012 after a reload.
-                n = Format(i + 1, "000000")
+                ' Uses five digits, the same as お気に入り表示処理, so row 12 shows as 00012 after a
+                ' sort and after a reload.
+                n = Format(i + 1, "00000")
                 sender.Items(i).SubItems(0).Text = n
             Next
 
