@@ -265,8 +265,8 @@ Public Class ライブラリ検索
 
     Private Sub ライブラリー検索_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ライブラリ検索ボタン.Click
 
-        ' Holds at most 21 ticked extensions (indexes 0 to 20).
-        Dim strSelExt(20) As String
+        ' Holds every ticked extension, up to the number of rows in ListView1.
+        Dim strSelExt(ListView1.Items.Count) As String
         Dim intSelExt As Integer
         Dim sststr2 As String
         Dim i As Integer
