@@ -27,6 +27,7 @@ Module directshow2
         TYP = Type.GetTypeFromCLSID(IID)
         ' The GUID is the DirectShow filter graph CLSID. The created object is used through its
         ' IGraphBuilder and IMediaSeeking interfaces.
+        Try
         OBJ = Activator.CreateInstance(TYP)
         pGraphBuilder = CType(OBJ, DirectShowDefine.IGraphBuilder)
 
@@ -53,6 +54,7 @@ Module directshow2
                      Format(pos \ 6000 Mod 60, "00") & ":" & _
                      Format(pos \ 100 Mod 60, "00")
         End If
+        Finally
         'シーキングインターフェイス解放
         If Not pMediaSeeking Is Nothing Then
             ' Released here so the graph and the file it opened are not held until garbage
@@ -71,6 +73,7 @@ Module directshow2
             Marshal.ReleaseComObject(pGraphBuilder)
             pGraphBuilder = Nothing
         End If
+        End Try
 
         Return s長さ
     End Function
