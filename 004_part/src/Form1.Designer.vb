@@ -404,8 +404,9 @@ Partial Class Form1
         '
         Me.NESと同じフォルダーに書く.AutoSize = True
         Me.NESと同じフォルダーに書く.BackColor = System.Drawing.Color.Gold
-        Me.NESと同じフォルダーに書く.Checked = My.MySettings.Default.NESと同じフォルダーに書く
         Me.NESと同じフォルダーに書く.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.NESと同じフォルダーに書く.Checked = My.MySettings.Default.NESと同じフォルダーに書く
+        Me.NESと同じフォルダーに書く.DataBindings.Add(New System.Windows.Forms.Binding("Checked", My.MySettings.Default, "NESと同じフォルダーに書く", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.NESと同じフォルダーに書く.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.NESと同じフォルダーに書く.Location = New System.Drawing.Point(118, 45)
         Me.NESと同じフォルダーに書く.Name = "NESと同じフォルダーに書く"
