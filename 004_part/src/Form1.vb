@@ -171,6 +171,7 @@ Public Class Form1
         ListView1.Items.Clear()
         ListView1.BeginUpdate()
         Dim 枚数hantei As String
+        Try
 
         For iの = 0 To 集合リスト.Count - 1
             枚数hantei = ""
@@ -236,10 +237,12 @@ Public Class Form1
 
         リストビュー２色設定(ListView1, Color.Aquamarine, Color.LightYellow)
 
+        Finally
         ListView1.EndUpdate()
         FileClose(1)
 
         表示ボタン.BackColor = 表示ボタン表示色
+        End Try
         件数表示.Text = Format(ListView1.Items.Count, "###,##0")
 
 
@@ -319,6 +322,7 @@ Public Class Form1
     End Sub
     Private Sub NSFフォルダー名_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles NESフォルダー名入力.DragEnter
         Dim dropData As Object = e.Data.GetData(DataFormats.FileDrop)
+        If dropData Is Nothing Then Exit Sub
         Dim filename As String = dropData(0)
 
         'ドラッグ＆ドロップされたオブジェクトがファイルだった場合
@@ -326,6 +330,7 @@ Public Class Form1
             MsgBox("フォルダーを選んでください")
             Exit Sub
         End If
+        e.Effect = DragDropEffects.Copy
         NESフォルダー名入力.Text = filename
 
     End Sub
@@ -378,7 +383,7 @@ Public Class Form1
         For Each listViewItem2 In ListView1.SelectedItems
 
             If NESと同じフォルダーに書く.Checked Then
-                s = NESフォルダー名入力.Text
+                s = listViewItem2.SubItems(1).Text
             Else
                 s = 出力フォルダー名.Text
             End If
@@ -522,6 +527,7 @@ Public Class Form1
         終了枚数 = 0
 
         '---------------------’
+        Try
         For Kkk = 0 To ListView1.Items.Count - 1
             If ListView1.Items(Kkk).Checked = False Then
 
@@ -538,9 +544,10 @@ Public Class Form1
                     出力ファイル名 = 出力フォルダー名.Text & "\" & ファイル名 & ".fds"
                 End If
                 '------------------
-                Dim s1 As FileStream
-                Dim s2 As FileStream
+                Dim s1 As FileStream = Nothing
+                Dim s2 As FileStream = Nothing
 
+                Try
                 s1 = New FileStream( _
                    入力ファイル名, _
                    FileMode.Open, _
@@ -559,7 +566,8 @@ Public Class Form1
                 s2.Write(しみだしREC, 0, 16)
                 For Idx = 0 To 枚数レコード - 1
 
-                    s1.Read(NES_REC, 0, 65536)
+                    Dim 読込数 As Integer = s1.Read(NES_REC, 0, 65536)
+                    If 読込数 < 65536 Then Array.Clear(NES_REC, 読込数, 65536 - 読込数)
 
                     変換処理()
 
@@ -568,18 +576,26 @@ Public Class Form1
 
                 Next
 
-                s1.Close()
-                s1.Dispose()
-                s2.Close()
-                s2.Dispose()
+                Finally
+                    If s1 IsNot Nothing Then
+                        s1.Close()
+                        s1.Dispose()
+                    End If
+                    If s2 IsNot Nothing Then
+                        s2.Close()
+                        s2.Dispose()
+                    End If
+                End Try
 
                 ' Column 8 is the status column, which starts empty from 表示処理.
                 ListView1.Items(Kkk).SubItems(8).Text = "完了"
                 終了枚数 = 終了枚数 + 1
             End If
         Next
+        Finally
         変換実行中 = 0          '処理中スイッチ ＯＦＦ
         変換開始ボタン.BackColor = 処理前色
+        End Try
 
         メッセージ表示.Text = "変換が全て完了しました 「" + _
         Format(終了枚数, "##0」") + "件"
@@ -705,6 +721,7 @@ Public Class Form1
 
     Private Sub 出力フォルダー名_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles 出力フォルダー名.DragEnter
         Dim dropData As Object = e.Data.GetData(DataFormats.FileDrop)
+        If dropData Is Nothing Then Exit Sub
         Dim filename As String = dropData(0)
 
 
@@ -713,6 +730,7 @@ Public Class Form1
             MsgBox("フォルダーを選んでください")
             Exit Sub
         End If
+        e.Effect = DragDropEffects.Copy
         出力フォルダー名.Text = filename
 
 
@@ -752,7 +770,7 @@ Public Class Form1
         End If
 
         If System.IO.File.Exists(エミュレータ名入力.Text) = False Then
-            MsgBox("指定したエミュレータ・ファイルが見つかりません　" & 対象ファイル名)
+            MsgBox("指定したエミュレータ・ファイルが見つかりません　" & エミュレータ名入力.Text)
             Exit Sub
         End If
 
@@ -850,6 +868,7 @@ Public Class Form1
 
     Private Sub エミュレータ名入力_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles エミュレータ名入力.DragEnter
         Dim dropData As Object = e.Data.GetData(DataFormats.FileDrop)
+        If dropData Is Nothing Then Exit Sub
         Dim filename As String = dropData(0)
 
         If Not IO.File.Exists(filename) Then
@@ -858,6 +877,7 @@ Public Class Form1
             Exit Sub
         End If
 
+        e.Effect = DragDropEffects.Copy
         エミュレータ名入力.Text = filename
 
     End Sub
