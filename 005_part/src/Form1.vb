@@ -114,6 +114,7 @@ Private Structure TOKEN_PRIVILEGES
             'MP3  1
             'MID  2
             PutIni("pasofami_win", "vol_wav_kbn_sw", vol_wav_kbn_sw, 実行パス名 & "\pasofami.ini")
+            AudioMixerHelper.SetVolume(初期音量)
 
             Dim xx = プロセス実行中チェック(Trim(パソファミフルファイル名))
             e.Cancel = False
@@ -204,7 +205,7 @@ Private Structure TOKEN_PRIVILEGES
         Environment.ExitCode = 0
 
         ' Only 0, 1 and 2 check a radio button; any other stored value leaves all three unchecked.
-        vol_wav_kbn_sw_str = GetIni("pasofami_win", "vol_wav_kbn_sw", str_null, 実行パス名 & "\pasofami.ini")
+        vol_wav_kbn_sw_str = GetIni("pasofami_win", "vol_wav_kbn_sw", "0", 実行パス名 & "\pasofami.ini")
         vol_wav_kbn_sw = CInt(vol_wav_kbn_sw_str)
         If (vol_wav_kbn_sw = 0) Then
             WAV出力.Checked = True
@@ -236,7 +237,7 @@ Private Structure TOKEN_PRIVILEGES
         mp3_out_quality = CInt(GetIni("pasofami_win", "mp3_out_quality", "4", 実行パス名 & "\pasofami.ini"))
 
         初期音量 = AudioMixerHelper.GetVolume()
-        ' The starting volume is restored only when a conversion ends.
+        ' The starting volume is restored when a conversion ends and when the form closes.
         AudioMixerHelper.SetVolume(7000)
 
     End Sub
@@ -401,7 +402,7 @@ Private Structure TOKEN_PRIVILEGES
             temp_bb = SD(123)
             ' Byte 123 is read from bit 0 upward against sp_exp_ary. Only the lowest set bit is
             ' named, e.g. &H06 gives "VRCⅥ"'s neighbour "VRCⅦ".
-            For cnter = 0 To 7
+            For cnter = 0 To sp_list.Length - 1
                 If (temp_bb And 1) Then
                     sp_exp = sp_list(cnter)
                     Exit For
@@ -521,14 +522,16 @@ Private Structure TOKEN_PRIVILEGES
     Private Sub NSFフォルダー名_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles NSFフォルダー名.DragEnter
 
         Dim 表示フォルダー名 As String
-        表示フォルダー名 = CStr(e.Data.GetData(DataFormats.FileDrop)(0))
-        If System.IO.Directory.Exists(表示フォルダー名) = False Then
-            MsgBox("フォルダーを選んでください")
+        If Not e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.None
             Exit Sub
         End If
-        NSFフォルダー名.Text = 表示フォルダー名
-        ' 表示可能ボタンがタップされた時の処理
-        Call 表示処理(NSFフォルダー名.Text)
+        表示フォルダー名 = CStr(e.Data.GetData(DataFormats.FileDrop)(0))
+        If System.IO.Directory.Exists(表示フォルダー名) = False Then
+            e.Effect = DragDropEffects.None
+            Exit Sub
+        End If
+        e.Effect = DragDropEffects.Copy
 
     End Sub
 
@@ -1551,8 +1554,8 @@ next_step:
     End Sub
 
     ''' <summary>
-    ''' For each WAV it deletes any MP3 of the same name, converts, then deletes the WAV. The WAV is
-    ''' deleted even when GOGO_RTN returns nonzero.
+    ''' For each WAV it deletes any MP3 of the same name, converts, then deletes the WAV only when
+    ''' GOGO_RTN returns 0.
     ''' </summary>
     Private Sub wav_to_mp3(ByVal WAVフォルダー名 As String)
 
@@ -1590,7 +1593,7 @@ next_step:
                 MsgBox("ＭＰ３変換エラー：" & wav_to_mp3_rtn_code)
             End If
 
-            If System.IO.File.Exists(CStr(f_list(cnter))) Then
+            If wav_to_mp3_rtn_code = 0 AndAlso System.IO.File.Exists(CStr(f_list(cnter))) Then
                 File.Delete(CStr(f_list(cnter)))
             End If
 
