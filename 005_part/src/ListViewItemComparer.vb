@@ -32,7 +32,7 @@ Public Class ListViewItemComparer
                 If itemx.SubItems(_column).Text.length = itemy.SubItems(_column).Text.length Then
                     Return String.Compare(itemx.SubItems(_column).Text, itemy.SubItems(_column).Text)
                 Else
-                    Return String.Compare(itemx.SubItems(_column).Text.length, itemy.SubItems(_column).Text.length)
+                    Return itemx.SubItems(_column).Text.length.CompareTo(itemy.SubItems(_column).Text.length)
                 End If
             End If
         Else
@@ -55,9 +55,9 @@ Public Class ListViewItemComparer
                     End If
                 Else
                     If 比較方法 = 0 Then
-                        Return String.Compare(itemx.SubItems(_column).Text.length, itemy.SubItems(_column).Text.length)
+                        Return itemx.SubItems(_column).Text.length.CompareTo(itemy.SubItems(_column).Text.length)
                     Else
-                        Return String.Compare(itemy.SubItems(_column).Text.length, itemx.SubItems(_column).Text.length)
+                        Return itemy.SubItems(_column).Text.length.CompareTo(itemx.SubItems(_column).Text.length)
                     End If
                 End If
             End If
