@@ -197,6 +197,7 @@ Module Module1
         rc = MPGE_getVersion(mnor2, verstr)
 
         '一応変換の準備メソッド初期化を実行
+        rc = ME_INTERNALERROR
         rc = MPGE_initializeWork()
         If rc <> ME_NOERR Then
             MsgBox(rc & "でJvtclameラッパーの初期化でエラー")
@@ -239,6 +240,8 @@ Module Module1
         rc = MPGE_detectConfigure()
         If rc <> ME_NOERR Then
             MsgBox("解析エラーが発生しました エラーコード= " & CStr(rc) & "「" & wav_nam & "」", MsgBoxStyle.Exclamation)
+            MPGE_closeCoder()
+            MPGE_endCoder()
             GOGO_RTN = 1
             Exit Function
         End If
@@ -255,6 +258,7 @@ Module Module1
         ' Frames are encoded until any code other than ME_NOERR. ME_EMPTYSTREAM marks the normal
         ' end, and cnt counts the last call too.
         Do
+            rc = ME_INTERNALERROR
             rc = MPGE_processFrame()
             cnt = cnt + 1
         Loop While rc = ME_NOERR
