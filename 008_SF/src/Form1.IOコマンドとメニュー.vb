@@ -376,6 +376,7 @@ Partial Public Class Form1
         Dim CMD(64) As Byte
 
         Dim 書き込みバイト数 As Integer
+        Dim 再送回数 As Integer = 0
 
         '初期化処理
         Call IO基本設定()
@@ -457,11 +458,21 @@ Partial Public Class Form1
             If sw128 = 1 Then
                 ' In 128-byte mode a status below &H80 steps i back by 128 so that Next lands on
                 ' the same offset and the chunk is sent again. For example, i = &H100 becomes
-                ' &H80, then &H100 again. This repeats for as long as the status stays below &H80,
-                ' and the bar only moves for accepted chunks.
+                ' &H80, then &H100 again. This repeats up to five times for the same chunk, after
+                ' which an error is logged and writing stops. The bar only moves for accepted chunks.
                 If pbar < &H80 Then '80 1更新散乱
+                    再送回数 += 1
+                    If 再送回数 > 5 Then
+                        Dim s4(0) As String
+                        s4(0) = Hex$(BANK_ADDR) & "エリア : 書込エラー " & Hex$(i)
+                        Dim itm4 As New System.Windows.Forms.ListViewItem(s4)
+                        ListView1.Items.Add(itm4)
+                        ListView1.EnsureVisible(ListView1.Items.Count - 1)
+                        Exit For
+                    End If
                     i -= 128
                 Else
+                    再送回数 = 0
                     ' Each confirmed chunk advances the bar by 128, so the bar's maximum is
                     ' expected in bytes.
                     ProgressBar1.Step = 128
