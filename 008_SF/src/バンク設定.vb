@@ -4,9 +4,12 @@ Public Class バンク設定
         Dim 読込データバッファ(0 To 64) As Byte
 
         Dim SFM_DATA As Integer
-        ' The text box allows two upper-case characters, so "&H" plus them converts to 0–255, e.g.
-        ' "80" gives 128. Empty or non-hex text throws here before anything is sent.
-        SFM_DATA = "&H" & TextBox_SFM_DATA.Text
+        ' The text box allows two upper-case characters, read as hex to 0–255, e.g.
+        ' "80" gives 128. Empty or non-hex text shows a message and nothing is sent.
+        If Not Integer.TryParse(TextBox_SFM_DATA.Text, System.Globalization.NumberStyles.HexNumber, System.Globalization.CultureInfo.InvariantCulture, SFM_DATA) Then
+            MsgBox("データを16進数で入力してください。")
+            Exit Sub
+        End If
 
         'データ出力
         Form1.IO基本設定()
