@@ -146,10 +146,10 @@ Public Class ライブラリ検索
         '並び替え
         sender.Sort()
 
-        ' Rows are renumbered after sorting because the old numbers moved with their rows. Here it
-        ' is six digits, e.g. the 12th row becomes "000012", while loading and searching use five.
+        ' Rows are renumbered after sorting because the old numbers moved with their rows, in five
+        ' digits as in loading and searching, e.g. the 12th row becomes "00012".
         For i = 0 To sender.Items.Count - 1
-            sststr = Format(i + 1, "000000")
+            sststr = Format(i + 1, "00000")
             sender.Items(i).SubItems(0).Text = sststr
         Next
         リストビュー２色設定(sender, Color.Aquamarine, Color.LightYellow)
