@@ -275,6 +275,7 @@ Public Class ライブラリ作成Tests
             Dialogs.Find(Of Button)(make, "重複ファイルチェックボタン").PerformClick()
             Dim duplicates = Opened(Of ライブラリ管理.重複チェック)()
             Dialogs.Find(Of Button)(duplicates, "重複チェック開始ボタン").PerformClick()
+            Dialogs.Find(Of Button)(duplicates, "重複チェック開始ボタン").PerformClick()
             Dim found = Dialogs.Find(Of ListView)(duplicates, "ListView1").Items.Cast(Of ListViewItem).ToArray()
             Assert.Equal({"one.GB", "two.GB"}, found.Select(Function(r) Path.GetFileName(r.SubItems(1).Text)).OrderBy(Function(n) n))
             found.First(Function(r) r.SubItems(1).Text.EndsWith("two.GB")).Checked = True
