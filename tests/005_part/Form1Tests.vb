@@ -71,6 +71,16 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub AFirstStartChoosesWavAndAnUnnamedChipIsListedBlank()
+        File.WriteAllText(Path.Combine(exeDir, "pasofami.ini"), "[pasofami_win]" & vbCrLf & "sw=0000000000" & vbCrLf)
+        MakeNsf(Path.Combine(dir, "sub", "future.NSF"), 1, &H40)
+        Using dialogs As New Dialogs, form = Start()
+            Assert.True(Dialogs.Find(Of RadioButton)(form, "WAV出力").Checked)
+            Assert.Equal("", Rows(form).Items.Cast(Of ListViewItem).Single(Function(r) r.SubItems(2).Text = "future").SubItems(5).Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheListIsCheckedToggledRemovedAndCopied()
         Using dialogs As New Dialogs, form = Start()
             Dim rows = Form1Tests.Rows(form)
