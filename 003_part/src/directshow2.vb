@@ -28,51 +28,51 @@ Module directshow2
         ' The GUID is the DirectShow filter graph CLSID. The created object is used through its
         ' IGraphBuilder and IMediaSeeking interfaces.
         Try
-        OBJ = Activator.CreateInstance(TYP)
-        pGraphBuilder = CType(OBJ, DirectShowDefine.IGraphBuilder)
+            OBJ = Activator.CreateInstance(TYP)
+            pGraphBuilder = CType(OBJ, DirectShowDefine.IGraphBuilder)
 
-        'RenderFile()でファイルを開く
-        pGraphBuilder.RenderFile(ファイル名, "")
-        pMediaSeeking = pGraphBuilder
-        'メディア ストリームの再生速度を取得します。
-        pMediaSeeking.GetRate(1.0#)
-        '全体の時間を返します。
+            'RenderFile()でファイルを開く
+            pGraphBuilder.RenderFile(ファイル名, "")
+            pMediaSeeking = pGraphBuilder
+            'メディア ストリームの再生速度を取得します。
+            pMediaSeeking.GetRate(1.0#)
+            '全体の時間を返します。
 
-        pMediaSeeking.GetDuration(duration)
-        '1/100秒単位に直す
-        pos = CType(duration / 100000, Double)
-        'フォーム再描画
-        Application.DoEvents()
+            pMediaSeeking.GetDuration(duration)
+            '1/100秒単位に直す
+            pos = CType(duration / 100000, Double)
+            'フォーム再描画
+            Application.DoEvents()
 
-        If pos = 0 Then
-            s長さ = "00:00:00"
-        Else
-            ' Duration is in 100-nanosecond units, so dividing by 100000 gives hundredths of a
-            ' second. For 90 minutes, 54,000,000,000 units become pos 540000, giving 1 h, 30 min
-            ' and 0 s, so "01:30:00".
-            s長さ = Format(pos \ 360000 Mod 60, "00") & ":" & _
-                     Format(pos \ 6000 Mod 60, "00") & ":" & _
-                     Format(pos \ 100 Mod 60, "00")
-        End If
+            If pos = 0 Then
+                s長さ = "00:00:00"
+            Else
+                ' Duration is in 100-nanosecond units, so dividing by 100000 gives hundredths of a
+                ' second. For 90 minutes, 54,000,000,000 units become pos 540000, giving 1 h, 30 min
+                ' and 0 s, so "01:30:00".
+                s長さ = Format(pos \ 360000 Mod 60, "00") & ":" & _
+                         Format(pos \ 6000 Mod 60, "00") & ":" & _
+                         Format(pos \ 100 Mod 60, "00")
+            End If
         Finally
-        'シーキングインターフェイス解放
-        If Not pMediaSeeking Is Nothing Then
-            ' Released here so the graph and the file it opened are not held until garbage
-            ' collection.
-            Marshal.ReleaseComObject(pMediaSeeking)
-            pMediaSeeking = Nothing
-        End If
-        'フィルタグラフインターフェイス解法
-        If Not pGraphBuilder Is Nothing Then
-            Marshal.ReleaseComObject(pGraphBuilder)
-            pGraphBuilder = Nothing
-        End If
-        'フィルタグラフインターフェイス解法
+            'シーキングインターフェイス解放
+            If Not pMediaSeeking Is Nothing Then
+                ' Released here so the graph and the file it opened are not held until garbage
+                ' collection.
+                Marshal.ReleaseComObject(pMediaSeeking)
+                pMediaSeeking = Nothing
+            End If
+            'フィルタグラフインターフェイス解法
+            If Not pGraphBuilder Is Nothing Then
+                Marshal.ReleaseComObject(pGraphBuilder)
+                pGraphBuilder = Nothing
+            End If
+            'フィルタグラフインターフェイス解法
 
-        If Not pGraphBuilder Is Nothing Then
-            Marshal.ReleaseComObject(pGraphBuilder)
-            pGraphBuilder = Nothing
-        End If
+            If Not pGraphBuilder Is Nothing Then
+                Marshal.ReleaseComObject(pGraphBuilder)
+                pGraphBuilder = Nothing
+            End If
         End Try
 
         Return s長さ

@@ -200,37 +200,37 @@ Public Class コピー_移動
                             com_fs1 = Nothing
                             com_fs2 = Nothing
                             Try
-                            com_fs1 = New FileStream(Entry_filename_path, FileMode.Open, FileAccess.Read)
-                            com_fs2 = New FileStream(Save_filename, FileMode.Open, FileAccess.Read)
-                            ' Files of different length cannot match, so they go straight to the
-                            ' numbered-name step without reading bytes.
-                            If com_fs1.Length <> com_fs2.Length Then
+                                com_fs1 = New FileStream(Entry_filename_path, FileMode.Open, FileAccess.Read)
+                                com_fs2 = New FileStream(Save_filename, FileMode.Open, FileAccess.Read)
+                                ' Files of different length cannot match, so they go straight to the
+                                ' numbered-name step without reading bytes.
+                                If com_fs1.Length <> com_fs2.Length Then
+                                    com_fs1.Close()
+                                    com_fs1.Dispose()
+                                    com_fs2.Close()
+                                    com_fs2.Dispose()
+                                    GoTo chigau
+                                End If
+                                ' Both files are read whole into memory, so memory use is about twice
+                                ' the file size.
+                                ReDim b1(com_fs1.Length - 1)
+                                ReDim b2(com_fs2.Length - 1)
+
+                                i = com_fs1.Read(b1, 0, CInt(com_fs1.Length))
+                                i = com_fs2.Read(b2, 0, CInt(com_fs2.Length))
+                                ' A result of 0 is treated as identical content.
+                                i = MemComp(b1, 0, b2, 0, CInt(com_fs1.Length))
                                 com_fs1.Close()
                                 com_fs1.Dispose()
                                 com_fs2.Close()
                                 com_fs2.Dispose()
-                                GoTo chigau
-                            End If
-                            ' Both files are read whole into memory, so memory use is about twice
-                            ' the file size.
-                            ReDim b1(com_fs1.Length - 1)
-                            ReDim b2(com_fs2.Length - 1)
-
-                            i = com_fs1.Read(b1, 0, CInt(com_fs1.Length))
-                            i = com_fs2.Read(b2, 0, CInt(com_fs2.Length))
-                            ' A result of 0 is treated as identical content.
-                            i = MemComp(b1, 0, b2, 0, CInt(com_fs1.Length))
-                            com_fs1.Close()
-                            com_fs1.Dispose()
-                            com_fs2.Close()
-                            com_fs2.Dispose()
-                            If i = 0 Then
-                                Result = "スキップ"
-                                ' Identical in move mode: nothing is written, but the source is
-                                ' still deleted.
-                                If コピー_移動_区分 = 1 Then GoTo sakujo
-                                GoTo tugi
-                            End If
+                                If i = 0 Then
+                                    Result = "スキップ"
+                                    ' Identical in move mode: nothing is written, but the source is
+                                    ' still deleted.
+                                    If コピー_移動_区分 = 1 Then GoTo sakujo
+                                    GoTo tugi
+                                End If
                             Catch
                                 If com_fs1 IsNot Nothing Then com_fs1.Dispose()
                                 If com_fs2 IsNot Nothing Then com_fs2.Dispose()

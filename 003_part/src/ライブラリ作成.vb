@@ -347,35 +347,35 @@ Public Class ライブラリ作成
         ListView3.BeginUpdate()
 
         Try
-        If ドライブ指定チェックボタン.Checked Then
-            For i = 0 To ListView1.Items.Count - 1
-                If ListView1.Items(i).Checked Then
-                    ドライブ検索件数 = 0
-                    検索ドライブ表示.Text = Mid(ListView1.Items(i).SubItems(0).Text, 1, 2)
-                    System.Windows.Forms.Application.DoEvents()
-                    ファイル名取得(Mid(ListView1.Items(i).SubItems(0).Text, 1, 3))
-                    ListView1.Items(i).SubItems(1).Text = Format(ドライブ検索件数, "###,##0")
-                    If ライブラリ作成検索中止フラグ <> 0 Then
-                        Exit For
+            If ドライブ指定チェックボタン.Checked Then
+                For i = 0 To ListView1.Items.Count - 1
+                    If ListView1.Items(i).Checked Then
+                        ドライブ検索件数 = 0
+                        検索ドライブ表示.Text = Mid(ListView1.Items(i).SubItems(0).Text, 1, 2)
+                        System.Windows.Forms.Application.DoEvents()
+                        ファイル名取得(Mid(ListView1.Items(i).SubItems(0).Text, 1, 3))
+                        ListView1.Items(i).SubItems(1).Text = Format(ドライブ検索件数, "###,##0")
+                        If ライブラリ作成検索中止フラグ <> 0 Then
+                            Exit For
+                        End If
                     End If
-                End If
-            Next
-        Else
-            For i = 0 To フォルダ名指定リスト数 - 1
-                If フォルダ名指定フラグ(i) = 1 Then
-                    ドライブ検索件数 = 0
-                    検索ドライブ表示.Text = Mid(フォルダ名指定リスト(i), 1, 1)
-                    System.Windows.Forms.Application.DoEvents()
-                    ファイル名取得(フォルダ名指定リスト(i))
-                    If ライブラリ作成検索中止フラグ <> 0 Then
-                        Exit For
+                Next
+            Else
+                For i = 0 To フォルダ名指定リスト数 - 1
+                    If フォルダ名指定フラグ(i) = 1 Then
+                        ドライブ検索件数 = 0
+                        検索ドライブ表示.Text = Mid(フォルダ名指定リスト(i), 1, 1)
+                        System.Windows.Forms.Application.DoEvents()
+                        ファイル名取得(フォルダ名指定リスト(i))
+                        If ライブラリ作成検索中止フラグ <> 0 Then
+                            Exit For
+                        End If
                     End If
-                End If
-            Next
+                Next
 
-        End If
-        ' The finish step runs whether the search completed or was stopped, so the UI is always
-        ' re-enabled.
+            End If
+            ' The finish step runs whether the search completed or was stopped, so the UI is always
+            ' re-enabled.
         Finally
             Call 検索終了処理()
             Call テスト書込クローズ()

@@ -173,75 +173,75 @@ Public Class Form1
         Dim 枚数hantei As String
         Try
 
-        For iの = 0 To 集合リスト.Count - 1
-            枚数hantei = ""
-            格納サイズ = ""
-            ファイル名 = 集合リスト(iの)
-            フォルダー名 = System.IO.Path.GetDirectoryName(ファイル名)
-            タイトル名 = System.IO.Path.GetFileNameWithoutExtension(ファイル名)
+            For iの = 0 To 集合リスト.Count - 1
+                枚数hantei = ""
+                格納サイズ = ""
+                ファイル名 = 集合リスト(iの)
+                フォルダー名 = System.IO.Path.GetDirectoryName(ファイル名)
+                タイトル名 = System.IO.Path.GetFileNameWithoutExtension(ファイル名)
 
-            ' ファイルの情報を取得する
-            FileOpen(1, ファイル名, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared)
+                ' ファイルの情報を取得する
+                FileOpen(1, ファイル名, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared)
 
-            'ヘッダーに記録されたファイルサイズを取得
-            For kの = 0 To 16 - 1
-                FileGet(1, REC(kの))
+                'ヘッダーに記録されたファイルサイズを取得
+                For kの = 0 To 16 - 1
+                    FileGet(1, REC(kの))
+                Next
+
+                ' Header byte 4 picks the side label. Any value other than 4, 8, 12 or 16 leaves the
+                ' label empty.
+                If REC(6) = &H40 And REC(7) = &H10 Then
+
+                    If REC(4) = 4 Then
+                        枚数hantei = "片面"
+                    End If
+                    If REC(4) = 8 Then
+                        枚数hantei = "両面"
+                    End If
+                    If REC(4) = 12 Then
+                        枚数hantei = "２枚"
+                    End If
+                    If REC(4) = 16 Then
+                        枚数hantei = "２枚"
+                    End If
+
+                    ファイルサイズ数値 = LOF(1) - 16
+                    ファイルサイズ = Format(ファイルサイズ数値 / 1024, "###KB")
+                    'フッターに記録されたファイルサイズを取得
+                    格納サイズ = ""
+                    Dim info2 As System.Byte() = New System.Byte(32) {}
+
+                    日付 = Format(System.IO.File.GetCreationTime(ファイル名), "yyyy/MM/dd HH:mm:ss")
+
+                    最終日付 = Format(System.IO.File.GetLastWriteTime(ファイル名), "yyyy/MM/dd HH:mm:ss")
+
+                    ' Column order must match the ListView headers. The conversion reads the folder
+                    ' from index 1 and the name without extension from index 2, and writes status to
+                    ' index 8.
+                    ReDim 格納配列(8)
+                    格納配列(0) = Format(リスト件数 + 1, "##0")
+                    格納配列(1) = フォルダー名
+                    格納配列(2) = タイトル名
+                    格納配列(3) = 格納サイズ
+                    格納配列(4) = 枚数hantei
+                    格納配列(5) = ファイルサイズ
+                    格納配列(6) = 最終日付
+                    格納配列(7) = 日付
+                    格納配列(8) = ""
+
+                    ListView1.Items.Add(New ListViewItem(格納配列))
+                    リスト件数 = リスト件数 + 1
+                End If
+                FileClose(1)
             Next
 
-            ' Header byte 4 picks the side label. Any value other than 4, 8, 12 or 16 leaves the
-            ' label empty.
-            If REC(6) = &H40 And REC(7) = &H10 Then
-
-                If REC(4) = 4 Then
-                    枚数hantei = "片面"
-                End If
-                If REC(4) = 8 Then
-                    枚数hantei = "両面"
-                End If
-                If REC(4) = 12 Then
-                    枚数hantei = "２枚"
-                End If
-                If REC(4) = 16 Then
-                    枚数hantei = "２枚"
-                End If
-
-                ファイルサイズ数値 = LOF(1) - 16
-                ファイルサイズ = Format(ファイルサイズ数値 / 1024, "###KB")
-                'フッターに記録されたファイルサイズを取得
-                格納サイズ = ""
-                Dim info2 As System.Byte() = New System.Byte(32) {}
-
-                日付 = Format(System.IO.File.GetCreationTime(ファイル名), "yyyy/MM/dd HH:mm:ss")
-
-                最終日付 = Format(System.IO.File.GetLastWriteTime(ファイル名), "yyyy/MM/dd HH:mm:ss")
-
-                ' Column order must match the ListView headers. The conversion reads the folder
-                ' from index 1 and the name without extension from index 2, and writes status to
-                ' index 8.
-                ReDim 格納配列(8)
-                格納配列(0) = Format(リスト件数 + 1, "##0")
-                格納配列(1) = フォルダー名
-                格納配列(2) = タイトル名
-                格納配列(3) = 格納サイズ
-                格納配列(4) = 枚数hantei
-                格納配列(5) = ファイルサイズ
-                格納配列(6) = 最終日付
-                格納配列(7) = 日付
-                格納配列(8) = ""
-
-                ListView1.Items.Add(New ListViewItem(格納配列))
-                リスト件数 = リスト件数 + 1
-            End If
-            FileClose(1)
-        Next
-
-        リストビュー２色設定(ListView1, Color.Aquamarine, Color.LightYellow)
+            リストビュー２色設定(ListView1, Color.Aquamarine, Color.LightYellow)
 
         Finally
-        ListView1.EndUpdate()
-        FileClose(1)
+            ListView1.EndUpdate()
+            FileClose(1)
 
-        表示ボタン.BackColor = 表示ボタン表示色
+            表示ボタン.BackColor = 表示ボタン表示色
         End Try
         件数表示.Text = Format(ListView1.Items.Count, "###,##0")
 
@@ -528,73 +528,73 @@ Public Class Form1
 
         '---------------------’
         Try
-        For Kkk = 0 To ListView1.Items.Count - 1
-            If ListView1.Items(Kkk).Checked = False Then
+            For Kkk = 0 To ListView1.Items.Count - 1
+                If ListView1.Items(Kkk).Checked = False Then
 
-            Else
-
-                フォルダー名 = ListView1.Items(Kkk).SubItems(1).Text
-                ファイル名 = ListView1.Items(Kkk).SubItems(2).Text
-                Dim 入力ファイル名, 出力ファイル名 As String
-                入力ファイル名 = フォルダー名 & "\" & ファイル名 & ".nes"
-
-                If 出力フォルダー名指定SW = 0 Then
-                    出力ファイル名 = フォルダー名 & "\" & ファイル名 & ".fds"
                 Else
-                    出力ファイル名 = 出力フォルダー名.Text & "\" & ファイル名 & ".fds"
+
+                    フォルダー名 = ListView1.Items(Kkk).SubItems(1).Text
+                    ファイル名 = ListView1.Items(Kkk).SubItems(2).Text
+                    Dim 入力ファイル名, 出力ファイル名 As String
+                    入力ファイル名 = フォルダー名 & "\" & ファイル名 & ".nes"
+
+                    If 出力フォルダー名指定SW = 0 Then
+                        出力ファイル名 = フォルダー名 & "\" & ファイル名 & ".fds"
+                    Else
+                        出力ファイル名 = 出力フォルダー名.Text & "\" & ファイル名 & ".fds"
+                    End If
+                    '------------------
+                    Dim s1 As FileStream = Nothing
+                    Dim s2 As FileStream = Nothing
+
+                    Try
+                        s1 = New FileStream( _
+                           入力ファイル名, _
+                           FileMode.Open, _
+                           FileAccess.Read)
+                        s1.Read(REC, 0, 16)
+
+                        枚数レコード = REC(4) \ 4
+                        みだしREC(4) = 枚数レコード
+
+                        ' FileMode.Create replaces any existing .fds file with the same name.
+                        s2 = New FileStream( _
+                            出力ファイル名, _
+                            FileMode.Create, _
+                            FileAccess.Write)
+
+                        s2.Write(しみだしREC, 0, 16)
+                        For Idx = 0 To 枚数レコード - 1
+
+                            Dim 読込数 As Integer = s1.Read(NES_REC, 0, 65536)
+                            If 読込数 < 65536 Then Array.Clear(NES_REC, 読込数, 65536 - 読込数)
+
+                            変換処理()
+
+                            s2.Write(FDS_REC, 0, 65500)
+
+
+                        Next
+
+                    Finally
+                        If s1 IsNot Nothing Then
+                            s1.Close()
+                            s1.Dispose()
+                        End If
+                        If s2 IsNot Nothing Then
+                            s2.Close()
+                            s2.Dispose()
+                        End If
+                    End Try
+
+                    ' Column 8 is the status column, which starts empty from 表示処理.
+                    ListView1.Items(Kkk).SubItems(8).Text = "完了"
+                    終了枚数 = 終了枚数 + 1
                 End If
-                '------------------
-                Dim s1 As FileStream = Nothing
-                Dim s2 As FileStream = Nothing
-
-                Try
-                s1 = New FileStream( _
-                   入力ファイル名, _
-                   FileMode.Open, _
-                   FileAccess.Read)
-                s1.Read(REC, 0, 16)
-
-                枚数レコード = REC(4) \ 4
-                みだしREC(4) = 枚数レコード
-
-                ' FileMode.Create replaces any existing .fds file with the same name.
-                s2 = New FileStream( _
-                    出力ファイル名, _
-                    FileMode.Create, _
-                    FileAccess.Write)
-
-                s2.Write(しみだしREC, 0, 16)
-                For Idx = 0 To 枚数レコード - 1
-
-                    Dim 読込数 As Integer = s1.Read(NES_REC, 0, 65536)
-                    If 読込数 < 65536 Then Array.Clear(NES_REC, 読込数, 65536 - 読込数)
-
-                    変換処理()
-
-                    s2.Write(FDS_REC, 0, 65500)
-
-
-                Next
-
-                Finally
-                    If s1 IsNot Nothing Then
-                        s1.Close()
-                        s1.Dispose()
-                    End If
-                    If s2 IsNot Nothing Then
-                        s2.Close()
-                        s2.Dispose()
-                    End If
-                End Try
-
-                ' Column 8 is the status column, which starts empty from 表示処理.
-                ListView1.Items(Kkk).SubItems(8).Text = "完了"
-                終了枚数 = 終了枚数 + 1
-            End If
-        Next
+            Next
         Finally
-        変換実行中 = 0          '処理中スイッチ ＯＦＦ
-        変換開始ボタン.BackColor = 処理前色
+            変換実行中 = 0          '処理中スイッチ ＯＦＦ
+            変換開始ボタン.BackColor = 処理前色
         End Try
 
         メッセージ表示.Text = "変換が全て完了しました 「" + _
