@@ -434,7 +434,7 @@ Public Class メイン
 
         ライブラリ名 = 現在のライブラリ名
         拡張子 = System.IO.Path.GetExtension(file_path)
-        拡張子 = Mid(拡張子, 2, 拡張子.Length - 1)
+        拡張子 = Mid(拡張子, 2)
 
         更新日時 = Format$(System.IO.File.GetLastWriteTime(file_path), "yyyy/MM/dd HH:mm:ss")
 

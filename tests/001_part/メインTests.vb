@@ -152,6 +152,9 @@ Public Class メインTests
             Assert.Equal(3, Rows(form).Items.Count)
             Dialogs.Raise(form, "ListView1_DragDrop", Rows(form), e)
             Assert.Equal(4, Rows(form).Items.Count)
+            ' A file with no extension is listed with an empty one.
+            Dialogs.Raise(form, "ListView1_DragDrop", Rows(form), New DragEventArgs(New DataObject(DataFormats.FileDrop, {Path.Combine(dir, "emulator")}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))
+            Assert.Equal("", Rows(form).Items(4).SubItems(2).Text)
         End Using
     End Sub
 
