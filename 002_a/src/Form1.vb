@@ -95,6 +95,7 @@ Public Class Form1
             ファイル名 = GetIni("emu", 拡張子リスト(i), "", iniファイル名)
 
             エミュレータＥＸＥ名(i).Text = ファイル名
+            エミュレータＥＸＥ名(i).Tag = ファイル名
             エミュレータＥＸＥ名(i).TextAlign = HorizontalAlignment.Left
             エミュレータＥＸＥ名(i).AllowDrop = True
             Me.Controls.Add(エミュレータＥＸＥ名(i))
@@ -197,9 +198,12 @@ Public Class Form1
                     エラー = 1
                 End If
             End If
-            ' Every row is written, even after an error. For shared keys the last row wins: index
-            ' 10 for SMS, 11 for SG, 14 for ROM.
-            PutIni("emu", 拡張子リスト(i), ファイル名, iniファイル名)
+            ' Every row is written, even after an error, but a row left as it was loaded does not
+            ' undo a change that an earlier row sharing its key (SMS, SG, ROM) has just written.
+            If ファイル名 <> エミュレータＥＸＥ名(i).Tag Or GetIni("emu", 拡張子リスト(i), "", iniファイル名) = エミュレータＥＸＥ名(i).Tag Then
+                PutIni("emu", 拡張子リスト(i), ファイル名, iniファイル名)
+                エミュレータＥＸＥ名(i).Tag = ファイル名
+            End If
         Next i
         If エラー = 0 Then
             MsgBox("ゲーム・エミュレータの設定が完了しました")

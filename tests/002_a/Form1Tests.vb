@@ -35,12 +35,15 @@ Public Class Form1Tests
             form.Show()
             Boxes(form)(0).Text = exe
             Boxes(form)(1).Text = "/nowhere/gb.exe"
+            ' Row 7 shares its SMS key with rows 8 and 10, which are left as they were.
+            Boxes(form)(7).Text = exe
             Dialogs.Find(Of Button)(form, "保存ボタン").PerformClick()
             Assert.Equal({"「/nowhere/gb.exe」のファイルが見つかりません", "エラーの為に保存できません"}, dialogs.Texts)
             Assert.Equal("", Boxes(form)(1).Text)
         End Using
         Dim text = File.ReadAllText(ini)
         Assert.Contains("[emu]" & vbCrLf & "SMC=" & exe & vbCrLf & "GB=" & vbCrLf, text)
+        Assert.Contains("SMS=" & exe & vbCrLf, text)
         Using form As New a.Form1
             form.Show()
             Assert.Equal(exe, Boxes(form)(0).Text)
