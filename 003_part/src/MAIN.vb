@@ -147,14 +147,15 @@ Partial Public Class メインメニュー
     End If
     拡張子リスト書込(現在のライブラリ名)
 
-    ' Other open forms get the new extension added to their lists, with an empty second column.
-    If ライブラリ検索_sw <> 0 Then
+    ' Other open forms get a new extension added to their lists, with an empty second column. An
+    ' updated one is already there.
+    If 拡張子重複 = 0 And ライブラリ検索_sw <> 0 Then
       ReDim lList1(1)
       lList1(0) = kakutyousi_help
       lList1(1) = ""
       ライブラリ検索_frm.ListView1.Items.Add(New ListViewItem(lList1))
     End If
-    If ライブラリ作成_sw <> 0 Then
+    If 拡張子重複 = 0 And ライブラリ作成_sw <> 0 Then
       ReDim lList2(1)
       lList2(0) = kakutyousi_help
       lList2(1) = ""

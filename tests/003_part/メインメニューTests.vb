@@ -204,6 +204,9 @@ Public Class メインメニューTests
             Dialogs.Find(Of TextBox)(form, "実行EXEファイル名入力１").Text = game
             Dialogs.Find(Of Button)(form, "拡張子名登録ボタン").PerformClick()
             Dim finder = Search(form, game, "XYZ")
+            ' Registering it again, confirmed, leaves one XYZ row in the open search's list.
+            dialogs.Answers.Enqueue(DialogResult.Yes)
+            Dialogs.Find(Of Button)(form, "拡張子名登録ボタン").PerformClick()
             ' The menu is the extension list's: the XYZ row there gets the emulator.
             Dialogs.Find(Of ListView)(finder, "ListView1").Items.Cast(Of ListViewItem).Single(Function(r) r.Text = "XYZ").Selected = True
             dialogs.Answers.Enqueue(emulator)
